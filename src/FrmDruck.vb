@@ -35,7 +35,7 @@ Public Class FrmDruck
                 PrintDocument1.Print()
             End If
         Catch
-            sf.MSG("Fehlermeldung", "Fehler beim Drucken!", ClassTelvaLor.MyMessageBox.Ok)
+            sf.MSG("Fehlermeldung", "Fehler beim Drucken!", ClassSFTools.MyMessageBox.Ok)
             sf.fehlerLog("Drucken - ")
         End Try
         anzeige = temp
@@ -431,7 +431,7 @@ Public Class FrmDruck
             End If
         Catch ex As Exception
             ' schritt names the last layout stage reached.
-            sf.MSG("Fehler bei der Druckvorschau", "Beim Aufbau der Druckseite Schritt " & schritt & " ist folgender Fehler aufgetreten:" & ex.Message, ClassTelvaLor.MyMessageBox.Ok)
+            sf.MSG("Fehler bei der Druckvorschau", "Beim Aufbau der Druckseite Schritt " & schritt & " ist folgender Fehler aufgetreten:" & ex.Message, ClassSFTools.MyMessageBox.Ok)
             sf.fehlerLog("Druckvorschau - " & vbNewLine & ex.Message)
         End Try
     End Sub

@@ -11,7 +11,7 @@ Partial Public Class FrmFreischalten
 
     Private Sub FrmFreischalten_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Label1.Text = programm_name
-        Label2.Text = "Version " & version
+        Label2.Text = "Version " & ClassProgramm.version
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
@@ -41,7 +41,7 @@ Partial Public Class FrmFreischalten
         Else
             FileOpen(1, pathProgramm & "\sf.ein", OpenMode.Output, OpenAccess.Default, OpenShare.Default, -1)
             WriteLine(1, "SYDENOR-Termin")
-            WriteLine(1, version)
+            WriteLine(1, ClassProgramm.version)
             WriteLine(1, s1)
             reg_nummer = Val(s1)
             WriteLine(1, s2)

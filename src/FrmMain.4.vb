@@ -126,7 +126,7 @@ Partial Public Class FrmMain
         Datum_Select = Today
 
         SetDesktopBounds(fenster_X, fenster_y, fenster_w, fenster_h)
-        Me.Text = "SYDENOR-Termin Version " & version
+        Me.Text = "SYDENOR-Termin Version " & ClassProgramm.version
 
 
         ' GetCommandLineArgs puts the program path first, so a second element is the file to open.
@@ -405,21 +405,21 @@ Partial Public Class FrmMain
 
     Private Sub MenuItemMail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItemMail.Click
         Try
-            System.Diagnostics.Process.Start("http://www.support-portal.example/bug.aspx?programm=" & programm_name & "&version=" & version)
+            System.Diagnostics.Process.Start("http://www.support-portal.example/bug.aspx?programm=" & programm_name & "&version=" & ClassProgramm.version)
         Catch
         End Try
     End Sub
 
     Private Sub MenuItemAktualisieren_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItemAktualisieren.Click
         Try
-            System.Diagnostics.Process.Start("http://www.support-portal.example/updates.aspx?programm=" & programm_name & "&version=" & version)
+            System.Diagnostics.Process.Start("http://www.support-portal.example/updates.aspx?programm=" & programm_name & "&version=" & ClassProgramm.version)
         Catch
         End Try
     End Sub
 
     Private Sub MenuItem3_Click_2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
         Try
-            System.Diagnostics.Process.Start("http://www.support-portal.example/vorschlag.aspx?programm=" & programm_name & "&version=" & version)
+            System.Diagnostics.Process.Start("http://www.support-portal.example/vorschlag.aspx?programm=" & programm_name & "&version=" & ClassProgramm.version)
         Catch
         End Try
     End Sub

@@ -25,7 +25,7 @@ Public Class FrmNotizen
         ' Only the stored copy is trimmed, to its last 28000 characters; 30000 characters lose the
         ' first 2000.
         If Len(notiz) > 28000 Then
-            notiz = Right(notiz, 28000)
+            notiz = Strings.Right(notiz, 28000)
         End If
         Me.Close()
 

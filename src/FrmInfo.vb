@@ -1,0 +1,3 @@
+Public Class FrmInfo
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class FrmMitglieder
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class FrmStart
+    Inherits System.Windows.Forms.Form
+End Class
