@@ -112,7 +112,7 @@ Partial Public Class FrmMain
         PanelTerminText.BackColor = rahmen(31).colorBack
 
         If str.Length > 1 Then
-            ModInit.s = str(0)
+            ModInit.s = str(1)
         End If
 
         ' The shareware version opens on the tab for shareware_monat instead of the current month.
