@@ -79,11 +79,36 @@ Public Class ClassFeiertage
         End Set
     End Property
 
+    ''' <summary>
+    ''' Bringt den Feiertag in das Jahr von jahr_berechnung: ein festes Datum auf denselben Tag,
+    ''' typ 2 mit demselben Abstand zum Ostersonntag.
+    ''' </summary>
     Public Function berechnen(jahr_berechnung As Date)
         Dim i As Integer
 
         If Year(jahr_berechnung) <> Year(datum) Then
+            If typ = 2 Then
+                i = CInt(datum.Date.Subtract(ostersonntag(Year(datum))).TotalDays)
+                datum = ostersonntag(Year(jahr_berechnung)).AddDays(i)
+            Else
+                datum = DateSerial(Year(jahr_berechnung), Month(datum), Microsoft.VisualBasic.Day(datum))
+            End If
         End If
+    End Function
+
+    ''' <summary>
+    ''' Ostersonntag eines Jahres (gregorianischer Kalender).
+    ''' </summary>
+    Public Shared Function ostersonntag(ByVal jahr As Integer) As Date
+        Dim a As Integer = jahr Mod 19
+        Dim b As Integer = jahr \ 100
+        Dim c As Integer = jahr Mod 100
+        Dim d As Integer = (19 * a + b - b \ 4 - (b - (b + 8) \ 25 + 1) \ 3 + 15) Mod 30
+        Dim e As Integer = (32 + 2 * (b Mod 4) + 2 * (c \ 4) - d - c Mod 4) Mod 7
+        Dim f As Integer = (a + 11 * d + 22 * e) \ 451
+        Dim monat As Integer = (d + e - 7 * f + 114) \ 31
+        Dim tag As Integer = (d + e - 7 * f + 114) Mod 31 + 1
+        Return New Date(jahr, monat, tag)
     End Function
 
 End Class

@@ -41,7 +41,7 @@ Module ModDatenbankspeichern
     ''' Mitarbeiter.
     ''' </summary>
     Public Sub daten_laden(ByVal datei As String)
-        Dim anzahl As Integer
+        Dim anzahl As Integer, s As String = ""
         ReDim termin(1)
         termin(0) = New ClassTermin
         ClassTermin.count = 0

@@ -53,6 +53,7 @@ Module ModInit
         ClassProgramm.TrialTage = 30 - CInt(Today.Subtract(datum_erststart.Date).TotalDays)
         startfenster = True
         Datum_Select = Today
+        file_select = ""
     End Sub
 
     ''' <summary>

@@ -36,7 +36,7 @@ Module Programm
         Dim uhr As New Timer With {.Interval = 50}
         AddHandler uhr.Tick, Sub()
                                  For Each f As Form In Application.OpenForms
-                                     If TypeOf f Is T AndAlso f.Visible Then
+                                     If TypeOf f Is T AndAlso f.Visible AndAlso Not f Is formmain Then
                                          uhr.Stop()
                                          antwort(DirectCast(f, T))
                                          Exit For
