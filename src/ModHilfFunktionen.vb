@@ -60,6 +60,8 @@ Partial Module ModHilfFunktionen
             End With
         Next
         term(0).sort()
+        'Platz für die Erinnerungen, die TimerMinute aus den Alarmen anhängt
+        ReDim Preserve erinnerung(erinnerung_ende + alarm_ende)
 
         'Feiertage in das angezeigte Jahr
         For t As Integer = 1 To feiertag_ende

@@ -95,6 +95,18 @@ Public Class TermineTest
         Assert.Equal(2, alarm_ende)
         Assert.Equal({11 * 60 + 45, k, 0}, {alarm(1, 0), alarm(1, 1), alarm(1, 2)})
         Assert.Equal({13 * 60, p, 2}, {alarm(2, 0), alarm(2, 1), alarm(2, 2)})
+
+        'TimerMinute öffnet in der Minute der Erinnerung das Erinnerungsfenster
+        Dim jetzt As Date = Now
+        k = neu(jetzt.Date.AddMinutes(jetzt.Hour * 60 + jetzt.Minute + 15), 30)
+        termin(k).Erinnerungszeit = 10
+        termin(p).Extra = 0
+        Termine_berechnen()
+        formmain.GetType().GetMethod("TimerMinute_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(formmain, {Nothing, EventArgs.Empty})
+        Assert.Equal(1, erinnerung_ende)
+        Assert.Equal(k, erinnerung(1))
+        Assert.True(formErinnerung.Visible)
+        formErinnerung.Hide()
     End Sub
 
     <Fact>
