@@ -34,7 +34,7 @@ Module ModGlobal
     Public fenster_X, fenster_y, fenster_w, fenster_h As Integer
     Public zeit_start, zeit_ende, zeit_raster, zeit_default, zeit_mittagstart, zeit_mittagende As Integer
     Public zeit_klick As Integer
-    Public zeit_xstart, zeit_xmin As Single
+    Public zeit_xstart, zeit_xmin As Double
     Public x_screen, y_screen As Single
     Public h_termin, w_termin As Integer
     Public termintext_rand As Integer = 8

@@ -128,12 +128,14 @@ Partial Module ModHilfFunktionen
         Dim hoehe As Integer = formmain.PictureBoxTerminGrafik.ClientSize.Height
         zeit_xstart = 40
         zeit_xmin = (breite - 2 * zeit_xstart) / (zeit_ende - zeit_start)
+        ' Ganze Pixel je Rasterschritt, damit ein Klick auf einen Balken seine Zeit nicht verschiebt
+        If zeit_raster > 0 And zeit_xmin * zeit_raster >= 1 Then zeit_xmin = Int(zeit_xmin * zeit_raster) / zeit_raster
         If zeit_xmin <= 0 Then zeit_xmin = 0.1F
 
         g.FillRectangle(New SolidBrush(rahmen(29).colorBack), 0, 0, breite, hoehe)
 
         'Mittagszeit
-        g.FillRectangle(New SolidBrush(rahmen(30).colorBack), zeit_x(zeit_mittagstart), 24, (zeit_mittagende - zeit_mittagstart) * zeit_xmin, hoehe - 24)
+        g.FillRectangle(New SolidBrush(rahmen(30).colorBack), zeit_x(zeit_mittagstart), 24, CSng((zeit_mittagende - zeit_mittagstart) * zeit_xmin), hoehe - 24)
 
         'Stundenskala in den oberen 24 Pixeln
         Dim f10 As Font = schriftart(10)
