@@ -154,7 +154,7 @@ Module ModInit
         fenster_X = 20 : fenster_y = 20 : fenster_w = 960 : fenster_h = 700
         zeit_start = 7 * 60 : zeit_ende = 19 * 60 : zeit_raster = 15 : zeit_default = 60
         zeit_mittagstart = 12 * 60 : zeit_mittagende = 13 * 60
-        arbeitstage = 5 : h_termin = 6 : w_termin = 8 : erinnerung_typ = 0
+        arbeitstage = 5 : h_termin = 6 : w_termin = 7 : erinnerung_typ = 0
         file_standard = "" : file_backup = False : balkentermintext = True
         netzfähig = False : minimiert = False : notify = False : taskleiste = True
 
