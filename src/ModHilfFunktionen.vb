@@ -232,10 +232,7 @@ Partial Module ModHilfFunktionen
         'regionale Feiertage und Heiligabend/Silvester sind zunächst inaktiv
         Dim aktiv() As Integer = {1, 0, 1, 1, 1, 1, 1, 1, 1, 0, 1, 0, 0, 0, 1, 1, 0}
         feiertag_ende = name.Length
-        ReDim feiertag(feiertag_ende + 20)
-        For t As Integer = 0 To feiertag_ende + 20
-            feiertag(t) = New ClassFeiertage
-        Next
+        feiertage_anlegen()
         For t As Integer = 1 To feiertag_ende
             With feiertag(t)
                 .name = name(t - 1)
@@ -245,6 +242,16 @@ Partial Module ModHilfFunktionen
                 .typ = typ(t - 1)
                 .enable = aktiv(t - 1)
             End With
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' feiertag(0..feiertag_ende + 20) als leere Einträge; FrmFeiertage schreibt neue über feiertag_ende.
+    ''' </summary>
+    Public Sub feiertage_anlegen()
+        ReDim feiertag(feiertag_ende + 20)
+        For t As Integer = 0 To feiertag_ende + 20
+            feiertag(t) = New ClassFeiertage
         Next
     End Sub
 End Module

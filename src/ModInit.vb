@@ -122,10 +122,7 @@ Module ModInit
             End With
             Input(1, druck_verschiebeX) : Input(1, druck_verschiebeY) : Input(1, druck_groesseX) : Input(1, druck_groesseY)
             Input(1, feiertag_ende)
-            ReDim feiertag(feiertag_ende + 20)
-            For t As Integer = 0 To feiertag_ende + 20
-                feiertag(t) = New ClassFeiertage
-            Next
+            feiertage_anlegen()
             For t As Integer = 1 To feiertag_ende
                 With feiertag(t)
                     Dim wert As Single, datum As Date
