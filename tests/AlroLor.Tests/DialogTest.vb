@@ -28,7 +28,6 @@ Public Class DialogTest
     <Fact>
     Public Sub Mitarbeiter_neu_umbenennen_loeschen_Termine_in_den_Pool()
         starten()
-        daten_laden(file_select)
         antworten(Of FrmMitglieder)(Sub(f)
                                         f.ButtonNeu.PerformClick()
                                         f.ButtonNeu.PerformClick()
@@ -186,7 +185,6 @@ Public Class DialogTest
     <Fact>
     Public Sub Entf_fragt_und_loescht_den_Termin_nur_bei_Ja()
         Dim f As FrmMain = starten()
-        daten_laden(file_select)
         termin(0).add(Today.AddHours(10))
         Dim taste As Reflection.MethodInfo = GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         melden("nein")
@@ -200,7 +198,6 @@ Public Class DialogTest
     <Fact>
     Public Sub Klick_auf_Namen_waehlt_Mitarbeiter()
         Dim f As FrmMain = starten()
-        daten_laden(file_select)
         antworten(Of FrmMitglieder)(Sub(m)
                                         m.ButtonNeu.PerformClick()
                                         m.ButtonOk.PerformClick()

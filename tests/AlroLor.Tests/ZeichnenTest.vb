@@ -1,21 +1,12 @@
 Imports System.Reflection
 
 Public Class ZeichnenTest
-    Implements IDisposable
-
-    ''' <summary>
-    ''' Der nächste Start lädt wieder eine leere Datei (ein Mitarbeiter, keine Termine).
-    ''' </summary>
-    Public Sub Dispose() Implements IDisposable.Dispose
-        ModInit.file_select = ""
-    End Sub
     ''' <summary>
     ''' Drei Mitarbeiter; Termine (Datum, Dauer in Minuten, Mitarbeiter) werden über termin(0).add
     ''' angelegt und berechnet, dann wird das Hauptfenster gezeichnet.
     ''' </summary>
     Private Function vorbereiten(ByVal ParamArray termine() As Object) As FrmMain
         Dim f As FrmMain = starten()
-        daten_laden(file_select)
         mitglied_ende = 3
         ReDim Preserve mitglied(4)
         init_mitglied(2)
