@@ -163,6 +163,8 @@ Partial Public Class FrmMain
         End If
 
         StatusBar1.Panels(0).Text = "Aktuelle Datei: " & file_select
+        'Netzfähige Datei: die Überwachung läuft wie nach den Optionen
+        TimerÜberwachung.Enabled = netzfähig
 
 
         user = 0

@@ -33,7 +33,8 @@ Module ModDatenbankspeichern
             FileClose(1)
         End Try
         file_select = datei
-        If File.Exists(datei) Then file_lasttime = File.GetLastWriteTime(datei)
+        'file_lasttime gehört zur überwachten Datei, nicht zur Zwischendatei des Netzbetriebs
+        If File.Exists(datei) And datei <> sf.PfadTemp & "\AlroLor.tmp" Then file_lasttime = File.GetLastWriteTime(datei)
     End Sub
 
     ''' <summary>

@@ -133,6 +133,47 @@ Public Class DateiTest
         Assert.False(vollversion)
         Assert.False(File.Exists(Path.Combine(pathProgramm, "sf.ein")))
     End Sub
+
+    <Fact>
+    Public Sub Netzfähige_Datei_wird_nach_Neustart_überwacht_und_neu_geladen()
+        starten()
+        daten_speichern(dokument("netz.dat"))
+        termin(0).add(New Date(2027, 3, 1, 9, 0, 0))
+        daten_speichern(dokument("aussen.dat"))
+        netzfähig = True
+        parameter_speichern()
+        netzfähig = False
+        Try
+            starten()
+            daten_laden(dokument("netz.dat"))
+            Assert.Equal(0, ClassTermin.count)
+            File.Copy(dokument("aussen.dat"), file_select, True)
+            Dim bis As Date = Now.AddSeconds(3)
+            Do While ClassTermin.count = 0 And Now < bis
+                Application.DoEvents()
+            Loop
+            Assert.Equal(1, ClassTermin.count)
+        Finally
+            netzfähig = False
+            File.Delete(file_parameter)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Netzbetrieb_Überwachung_vor_dem_Netzspeichern_behält_die_Änderung()
+        starten()
+        formmain.MenuItemSpeichern.PerformClick()
+        netzfähig = True
+        termin(0).add(New Date(2027, 3, 1, 9, 0, 0))
+        formmain.MenuItemSpeichern.PerformClick()
+        For Each uhr As String In {"TimerÜberwachung_Tick", "TimerNetzSpeichern_Tick"}
+            formmain.GetType().GetMethod(uhr, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(formmain, {Nothing, EventArgs.Empty})
+            Assert.Equal(1, ClassTermin.count)
+        Next
+        netzfähig = False
+        daten_laden(file_select)
+        Assert.Equal(1, ClassTermin.count)
+    End Sub
 End Class
 
 Public Class NeuTest
