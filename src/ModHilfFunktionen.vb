@@ -205,10 +205,11 @@ Partial Module ModHilfFunktionen
     End Sub
 
     ''' <summary>
-    ''' Beim Schließen: Datei und Einstellungen speichern.
+    ''' Beim Schließen: Datei und Einstellungen speichern; auch im Netzbetrieb gleich in die Datei,
+    ''' denn nach dem Schließen kopiert TimerNetzSpeichern die Zwischendatei nicht mehr.
     ''' </summary>
     Public Sub ende()
-        formmain.MenuItemSpeichern.PerformClick()
+        daten_speichern(file_select)
         If formmain.WindowState = FormWindowState.Normal Then
             fenster_X = formmain.Left : fenster_y = formmain.Top
             fenster_w = formmain.Width : fenster_h = formmain.Height

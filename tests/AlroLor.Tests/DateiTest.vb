@@ -160,19 +160,24 @@ Public Class DateiTest
     End Sub
 
     <Fact>
-    Public Sub Netzbetrieb_Überwachung_vor_dem_Netzspeichern_behält_die_Änderung()
+    Public Sub Netzbetrieb_Änderungen_erreichen_die_Datei()
         starten()
         formmain.MenuItemSpeichern.PerformClick()
         netzfähig = True
         termin(0).add(New Date(2027, 3, 1, 9, 0, 0))
         formmain.MenuItemSpeichern.PerformClick()
+        'Eine Überwachung vor dem Netzspeichern lädt die Datei nicht über die Änderung
         For Each uhr As String In {"TimerÜberwachung_Tick", "TimerNetzSpeichern_Tick"}
             formmain.GetType().GetMethod(uhr, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(formmain, {Nothing, EventArgs.Empty})
             Assert.Equal(1, ClassTermin.count)
         Next
+        'Eine Änderung kurz vor dem Schließen
+        termin(0).add(New Date(2027, 3, 2, 9, 0, 0))
+        formmain.Close()
         netzfähig = False
+        File.Delete(file_parameter)
         daten_laden(file_select)
-        Assert.Equal(1, ClassTermin.count)
+        Assert.Equal(2, ClassTermin.count)
     End Sub
 End Class
 
