@@ -143,10 +143,10 @@ Public Class FormOptionen
     Private Sub ListBoxSchrift_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBoxSchrift.SelectedIndexChanged
         Dim stil As FontStyle = Nothing
         i = ListBoxSchrift.SelectedIndex + 1
-        If CBool(schrift(i).Bold) Then stil = FontStyle.Bold
-        If CBool(schrift(i).Italic) Then stil = FontStyle.Italic
-        If CBool(schrift(i).Underline) Then stil = FontStyle.Underline
-        If CBool(schrift(i).Strike) Then stil = FontStyle.Strikeout
+        If CBool(schrift(i).Bold) Then stil = stil Or FontStyle.Bold
+        If CBool(schrift(i).Italic) Then stil = stil Or FontStyle.Italic
+        If CBool(schrift(i).Underline) Then stil = stil Or FontStyle.Underline
+        If CBool(schrift(i).Strike) Then stil = stil Or FontStyle.Strikeout
         Dim f As New Font(schrift(i).font, schrift(i).Size, stil)
 
         LabelSchrift.Text = schrift(i).font
@@ -160,10 +160,10 @@ Public Class FormOptionen
         Dim stil As FontStyle = Nothing
         i = ListBoxSchrift.SelectedIndex + 1
         s = ""
-        If CBool(schrift(i).Bold) Then stil = FontStyle.Bold
-        If CBool(schrift(i).Italic) Then stil = FontStyle.Italic
-        If CBool(schrift(i).Underline) Then stil = FontStyle.Underline
-        If CBool(schrift(i).Strike) Then stil = FontStyle.Strikeout
+        If CBool(schrift(i).Bold) Then stil = stil Or FontStyle.Bold
+        If CBool(schrift(i).Italic) Then stil = stil Or FontStyle.Italic
+        If CBool(schrift(i).Underline) Then stil = stil Or FontStyle.Underline
+        If CBool(schrift(i).Strike) Then stil = stil Or FontStyle.Strikeout
         Dim f As New Font(schrift(i).font, schrift(i).Size, stil)
 
         fo.Font = f
@@ -235,7 +235,9 @@ Public Class FormOptionen
 
     Private Sub PictureBoxRahmen_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PictureBoxRahmen.Paint
         i = ListBoxRahmen.SelectedIndex + 1
-        If i < 5 Then : i1 = 1 : Else : i1 = 5 : End If
+        ' The date items use the frame of item 1, the day cells that of item 7 and the rest that of
+        ' item 11, the three items that offer one.
+        If i < 7 Then : i1 = 1 : ElseIf i < 11 Then : i1 = 7 : Else : i1 = 11 : End If
         Dim b As New SolidBrush(rahmen(i).colorBack)
         Dim p As New Pen(rahmen(i1).colorFrame)
         ' The track bar range of 1 to 20 becomes a pen width of 0.4 to 8. For example, 5 gives a
@@ -248,6 +250,8 @@ Public Class FormOptionen
         ' drawing one pixel beyond the given width.
         Tab.FillRectangle(b, 10, 10, PictureBoxRahmen.Width - 21, PictureBoxRahmen.Height - 21)
         Tab.DrawRectangle(p, 10, 10, PictureBoxRahmen.Width - 21, PictureBoxRahmen.Height - 21)
+        b.Dispose()
+        p.Dispose()
     End Sub
 
     Private Sub ButtonVerzeichnis_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)

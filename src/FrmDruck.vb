@@ -10,8 +10,9 @@ Public Class FrmDruck
     Private Sub ButtonDrucken_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _
       ButtonDrucken.Click
 
-        ' anzeige is kept and restored around the print.
+        ' anzeige, the shown date and the employee are kept and restored around the print.
         Dim temp As String = anzeige
+        Dim mitarbeiter As Integer = Class_Mitglieder.index
 
         ' PrintPage reads only seite, the druck_ values and the two date pickers, so the dialog
         ' values must be copied before printing.
@@ -39,6 +40,8 @@ Public Class FrmDruck
             sf.fehlerLog("Drucken - ")
         End Try
         anzeige = temp
+        Datum_Select = Datum_Merke
+        Class_Mitglieder.index = mitarbeiter
     End Sub
 
     Private Sub FrmDruck_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -382,17 +385,20 @@ Public Class FrmDruck
                     Next t
                     ' With countTerm = 0 this ends on the first pass, and every day in the range
                     ' prints with its header only.
+                    ' A finished day leaves tt past countTerm, so it is told apart from an
+                    ' overflow of the last entry, which leaves tt at countTerm.
                     If tt = ClassTerm.countTerm Then
                         page_Termin = 0
+                        tt = tt + 1
                         Exit Do
                     Else
                         tt = tt + 1
                     End If
                 Loop
 
-                If tt = ClassTerm.countTerm Then
+                If tt > ClassTerm.countTerm Then
                     page_Termin = 0
-                    If Datum_Select.Date = CType(DateTimePickerBis.Value, Date).Date Then
+                    If Datum_Select.Date >= CType(DateTimePickerBis.Value, Date).Date Then
                         e.HasMorePages = False
                         Exit Do
                     Else
@@ -421,6 +427,8 @@ Public Class FrmDruck
                 End If
                 If e.HasMorePages Then Exit Do
             Loop
+            schrifttag.Dispose() : schrift.Dispose() : text1.Dispose() : text2.Dispose() : Zeit.Dispose()
+            pen1.Dispose() : pen2.Dispose() : sf.Dispose()
 
             schritt = 6
 

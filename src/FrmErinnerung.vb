@@ -48,9 +48,10 @@ Public Class FrmErinnerung
     End Sub
 
     Private Sub FrmErinnerung_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
+        Dim auswahl As Integer = ListBox1.SelectedIndex
         ListBox1.Items.Clear()
-        ' The list is rebuilt from the array on every paint. Each item shows the text up to the
-        ' first vbCr, cut to 30 characters.
+        ' The list is rebuilt from the array on every paint, and the selected entry stays selected.
+        ' Each item shows the text up to the first vbCr, cut to 30 characters.
         For t = 1 To erinnerung_ende
             s = termin(erinnerung(t)).Text
             i = InStr(s, vbCr)
@@ -60,7 +61,8 @@ Public Class FrmErinnerung
             s = Strings.Left(s, 30)
             ListBox1.Items.Add(s)
         Next t
-        ListBox1.SelectedIndex = 0
+        If auswahl < 0 Or auswahl >= ListBox1.Items.Count Then auswahl = 0
+        ListBox1.SelectedIndex = auswahl
     End Sub
 
 

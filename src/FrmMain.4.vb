@@ -81,7 +81,7 @@ Partial Public Class FrmMain
         ' be switched back on. It also pins the window to the top left at full screen width.
         If ansicht_NurZeitskala Then
             ansicht_NurZeitskala = True
-            MenuItemAnsichtNurZeitskala.Checked = False
+            MenuItemAnsichtNurZeitskala.Checked = True
 
             PanelPool.Visible = False
             PanelTerminText.Visible = False
@@ -125,7 +125,8 @@ Partial Public Class FrmMain
         jahr = Today.Year
         Datum_Select = Today
 
-        SetDesktopBounds(fenster_X, fenster_y, fenster_w, fenster_h)
+        ' The saved bounds are those of the full window; timeline-only mode keeps its own above.
+        If Not ansicht_NurZeitskala Then SetDesktopBounds(fenster_X, fenster_y, fenster_w, fenster_h)
         Me.Text = "SYDENOR-Termin Version " & ClassProgramm.version
 
 
@@ -173,6 +174,7 @@ Partial Public Class FrmMain
         ' Dots per inch divided by 25.4 gives pixels per millimetre. At 96 dpi this is about 3.78.
         x_screen = CDec(gr.DpiX / 25.4F)
         y_screen = CDec(gr.DpiY / 25.4F)
+        gr.Dispose()
 
         gr_bild = PictureBox1.CreateGraphics
 

@@ -62,6 +62,8 @@ Partial Public Class FrmMain
                                         formmain.Cursor = Cursors.PanWest
                                     ElseIf ((e.X - PictureBoxSchieben.Left - PictureBoxSchieben.Width)) > -4 Then
                                         formmain.Cursor = Cursors.PanEast
+                                        ' Resizing the end reads select_start as the bar's right edge.
+                                        select_start = PictureBoxSchieben.Left + PictureBoxSchieben.Width
                                     Else
                                         formmain.Cursor = Cursors.Hand
                                     End If
@@ -170,6 +172,8 @@ Partial Public Class FrmMain
         datum = Today.Date
         datum = datum.AddMinutes(zeit_klick)
         e.Graphics.DrawString(datum.ToString("t"), fnt, Brushes.Black, CType(1, Single), CType(1, Single))
+        fnt.Dispose()
+        stringFormat.Dispose()
     End Sub
 #End Region
 
@@ -306,6 +310,7 @@ Partial Public Class FrmMain
 
     Private Sub MenuItemNeu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemNeu.Click
         Dim i As Integer
+        Dim file_alt As String = file_select
         ' The current file is saved before the new one replaces it in memory.
         Me.MenuItemSpeichern.PerformClick()
         i = 1
@@ -354,6 +359,10 @@ Partial Public Class FrmMain
             term(0) = New ClassTerm() 'Fehler für Terminindex 0
             i = 1
             daten_speichern(SaveFileDialog1.FileName())
+            StatusBar1.Panels(0).Text = "Aktuelle Datei: " & file_select
+        Else
+            'abgebrochen: die bisherige Datei bleibt die aktuelle
+            file_select = file_alt
             StatusBar1.Panels(0).Text = "Aktuelle Datei: " & file_select
         End If
         Termine_berechnen()

@@ -281,9 +281,9 @@ Partial Public Class FrmMain
 
         'Termintext Drag
         If xposmausdrag > 0 And yposmausdrag > 0 And termindrag > 0 Then
-            ' Both axes must move more than 5 pixels, because this is And, not Or. A purely
-            ' horizontal or purely vertical move never starts a drag.
-            If Math.Abs(e.X - xposmausdrag) > 5 And Math.Abs(e.Y - yposmausdrag) > 5 Then
+            ' A move of more than 5 pixels along either axis starts the drag, so a purely
+            ' vertical move onto another entry starts it too.
+            If Math.Abs(e.X - xposmausdrag) > 5 Or Math.Abs(e.Y - yposmausdrag) > 5 Then
                 ' The payload is "Termin" followed by Str(index), which is the format every
                 ' DragDrop handler in this form parses back with Val.
                 PictureBoxTerminText.DoDragDrop("Termin" & Str(termindrag), DragDropEffects.Move)
@@ -468,6 +468,7 @@ Partial Public Class FrmMain
             ' This paints outside the Paint event, so the bar lasts only until the next repaint.
             ' It runs only while today is shown.
             termingrafik(grafik)
+            grafik.Dispose()
         End If
 
         'Alarm
@@ -605,6 +606,7 @@ Partial Public Class FrmMain
             ' The timer stays off while reading from the share, so no further tick starts a second
             ' reload. It is re-enabled below even after an error.
             TimerÜberwachung.Enabled = False
+            Dim file_select_temp As String = file_select
             Try
                 If IO.File.Exists(file_select) Then
                     'Aktuelle Datei
@@ -627,7 +629,6 @@ Partial Public Class FrmMain
                         ' only for the copy. While daten_laden runs, file_select points to that
                         ' copy and is restored afterwards.
                         IO.File.Copy(file_select, IO.Path.GetTempPath & IO.Path.GetFileName(file_select), True)
-                        Dim file_select_temp As String = file_select
                         file_select = IO.Path.GetTempPath & IO.Path.GetFileName(file_select)
                         daten_laden(file_select)
                         IO.File.Delete(IO.Path.GetTempPath & IO.Path.GetFileName(file_select))
@@ -640,6 +641,10 @@ Partial Public Class FrmMain
                 End If
 
             Catch ex As Exception
+                ' A failed copy or load points file_select back at the share and forgets the
+                ' stored write time, so the next tick reads the file again.
+                file_select = file_select_temp
+                file_lasttime = Nothing
                 StatusBar1.Refresh()
             End Try
 
@@ -851,6 +856,7 @@ Partial Public Class FrmMain
         ' LinearGradientBrush throws on a rectangle with zero width or height.
         Dim quadpinsel As New LinearGradientBrush(rahmenrechteck, rahmen(24).colorBack, rahmen(23).colorBack, LinearGradientMode.Vertical)
         e.Graphics.FillRectangle(quadpinsel, rahmenrechteck)
+        quadpinsel.Dispose()
 
 
 

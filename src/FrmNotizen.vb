@@ -22,10 +22,10 @@ Public Class FrmNotizen
             TextBoxNotiz.Text = Today & ", " & TimeOfDay & vbNewLine & TextBoxNeu.Text & vbNewLine & vbNewLine & TextBoxNotiz.Text
         End If
         notiz = TextBoxNotiz.Text
-        ' Only the stored copy is trimmed, to its last 28000 characters; 30000 characters lose the
-        ' first 2000.
+        ' Only the stored copy is trimmed, to its first 28000 characters, since new notes go on
+        ' top; 30000 characters lose the oldest 2000.
         If Len(notiz) > 28000 Then
-            notiz = Strings.Right(notiz, 28000)
+            notiz = Strings.Left(notiz, 28000)
         End If
         Me.Close()
 

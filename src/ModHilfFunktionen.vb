@@ -210,7 +210,8 @@ Partial Module ModHilfFunktionen
     ''' </summary>
     Public Sub ende()
         daten_speichern(file_select)
-        If formmain.WindowState = FormWindowState.Normal Then
+        'die Fensterlage nur Zeitskala ist nicht die des ganzen Fensters
+        If formmain.WindowState = FormWindowState.Normal And Not ansicht_NurZeitskala Then
             fenster_X = formmain.Left : fenster_y = formmain.Top
             fenster_w = formmain.Width : fenster_h = formmain.Height
         End If

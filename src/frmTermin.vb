@@ -161,8 +161,8 @@ Public Class frmTermin
 
     Private Sub DateTimePickerEndeZeit_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DateTimePickerEndeZeit.ValueChanged
         'minimal 5 minuten
-        Dim differenz As TimeSpan = termin_muster.DatumEnde.Subtract(termin_muster.DatumBeginn)
         termin_muster.DatumEnde = DateTimePickerEndeZeit.Value
+        Dim differenz As TimeSpan = termin_muster.DatumEnde.Subtract(termin_muster.DatumBeginn)
         DateTimePickerEnde.Value = termin_muster.DatumEnde
         ' Spans under 5 minutes are replaced by the start plus zeit_default minutes.
         If differenz.TotalMinutes < 5 Then

@@ -147,12 +147,23 @@ Public Class DateiTest
             starten()
             daten_laden(dokument("netz.dat"))
             Assert.Equal(0, ClassTermin.count)
+            File.Copy(file_select, dokument("leer.dat"), True)
             File.Copy(dokument("aussen.dat"), file_select, True)
             Dim bis As Date = Now.AddSeconds(3)
             Do While ClassTermin.count = 0 And Now < bis
                 Application.DoEvents()
             Loop
             Assert.Equal(1, ClassTermin.count)
+
+            'Ist die Datei gesperrt, wird die Änderung beim nächsten Takt gelesen
+            File.Copy(dokument("leer.dat"), file_select, True)
+            Dim sperre As New FileStream(file_select, FileMode.Open, FileAccess.Read, FileShare.None)
+            Dim takt As Reflection.MethodInfo = formmain.GetType().GetMethod("TimerÜberwachung_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            takt.Invoke(formmain, {Nothing, EventArgs.Empty})
+            Assert.Equal(dokument("netz.dat"), file_select)
+            sperre.Close()
+            takt.Invoke(formmain, {Nothing, EventArgs.Empty})
+            Assert.Equal(0, ClassTermin.count)
         Finally
             netzfähig = False
             File.Delete(file_parameter)

@@ -151,6 +151,23 @@ Public Class DialogTest
 
         f.MenuItem1AnischtTerminpool.PerformClick()
         Assert.True(f.PanelPool.Visible)
+
+        ' Beim Start mit nur Zeitskala liegt der Streifen oben über die ganze Breite; zurück und
+        ' beim Beenden gilt die gespeicherte Fensterlage.
+        ansicht_NurZeitskala = True
+        parameter_speichern()
+        Try
+            f = starten()
+            Dim fenster As New Rectangle(fenster_X, fenster_y, fenster_w, fenster_h)
+            Assert.Equal(New Point(0, 0), f.Location)
+            Assert.Equal(Screen.PrimaryScreen.Bounds.Width, f.Width)
+            Assert.True(f.Height < fenster.Height)
+            f.Close()
+            Assert.Equal(fenster, New Rectangle(fenster_X, fenster_y, fenster_w, fenster_h))
+        Finally
+            ansicht_NurZeitskala = False
+            File.Delete(file_parameter)
+        End Try
     End Sub
 
     <Fact>
@@ -163,6 +180,8 @@ Public Class DialogTest
         f.MenuItemHeute.PerformClick()
         Assert.Equal(Today, Datum_Select)
 
+        ' Die neue Notiz steht oben und bleibt, wenn die Notizen auf 28000 Zeichen gekürzt werden.
+        notiz = New String("x"c, 30000)
         Dim offen As Boolean
         antworten(Of FrmNotizen)(Sub(n)
                                      offen = notizen_an
@@ -173,13 +192,19 @@ Public Class DialogTest
         Assert.True(offen)
         Assert.False(notizen_an)
         Assert.Contains("Rückruf", notiz)
+        Assert.Equal(28000, Len(notiz))
 
         Dim anzahl As Integer = ClassTermin.count
         Datum_Select = Today.AddDays(3)
-        antworten(Of frmTermin)(Sub(t) t.ButtonOk.PerformClick())
+        ' Ein Ende vor dem Anfang wird durch die Standardlänge ersetzt.
+        antworten(Of frmTermin)(Sub(t)
+                                    t.DateTimePickerEndeZeit.Value = t.DateTimePickerBeginnZeit.Value.AddHours(-1)
+                                    t.ButtonOk.PerformClick()
+                                End Sub)
         f.MenuItemTerminN.PerformClick()
         Assert.Equal(anzahl + 1, ClassTermin.count)
         Assert.Equal(Today.AddDays(3), termin(ClassTermin.count).DatumBeginn.Date)
+        Assert.Equal(CDbl(zeit_default), (termin(ClassTermin.count).DatumEnde - termin(ClassTermin.count).DatumBeginn).TotalMinutes)
     End Sub
 
     <Fact>
@@ -207,6 +232,30 @@ Public Class DialogTest
         Cursor.Position = f.PictureBoxName.PointToScreen(New Point(5, RectSelectAll.Y + zeile + zeile \ 2))
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.PictureBoxName, {EventArgs.Empty})
         Assert.Equal(2, Class_Mitglieder.index)
+    End Sub
+
+    <Fact>
+    Public Sub Schrift_aendern_behaelt_fett_und_kursiv()
+        starten()
+        schrift(1).Bold = "True" : schrift(1).Italic = "True"
+        antworten(Of FormOptionen)(Sub(f)
+                                       Dim uhr As New Timer With {.Interval = 50}
+                                       AddHandler uhr.Tick, Sub()
+                                                                For Each d As Form In Application.OpenForms
+                                                                    If d.GetType().Name = "DialogForm" Then
+                                                                        uhr.Stop()
+                                                                        d.AcceptButton.PerformClick()
+                                                                        Exit For
+                                                                    End If
+                                                                Next
+                                                            End Sub
+                                       uhr.Start()
+                                       f.TabControl1.SelectedTab = f.TabPage3
+                                       f.ButtonAendern.PerformClick()
+                                       f.ButtonOk.PerformClick()
+                                   End Sub)
+        formmain.MenuItem18.PerformClick()
+        Assert.Equal({"True", "True"}, {schrift(1).Bold, schrift(1).Italic})
     End Sub
 
     ''' <summary>

@@ -106,6 +106,15 @@ Public Class TermineTest
         Assert.Equal(1, erinnerung_ende)
         Assert.Equal(k, erinnerung(1))
         Assert.True(formErinnerung.Visible)
+
+        'Die gewählte Erinnerung bleibt gewählt, wenn das Fenster neu zeichnet, und wird gelöscht
+        ReDim Preserve erinnerung(2)
+        erinnerung(2) = p : erinnerung_ende = 2
+        formErinnerung.Refresh()
+        formErinnerung.ListBox1.SelectedIndex = 1
+        formErinnerung.Refresh()
+        formErinnerung.ButtonLöschen.PerformClick()
+        Assert.Equal({1, k}, {erinnerung_ende, erinnerung(1)})
         formErinnerung.Hide()
     End Sub
 

@@ -76,6 +76,20 @@ Public Class ZeichnenTest
     End Sub
 
     <Fact>
+    Public Sub Ziehen_am_rechten_Rand_verschiebt_das_Ende_um_die_Mausstrecke()
+        Dim f As FrmMain = vorbereiten(Today.AddHours(10), 60, 1)
+        termingrafik(Graphics.FromImage(New Bitmap(f.PictureBoxTerminGrafik.ClientSize.Width, f.PictureBoxTerminGrafik.ClientSize.Height)))
+        doppelklick = 0
+        Dim rand As Integer = CInt((11 * 60 - zeit_start) * zeit_xmin + zeit_xstart) - 1
+        Dim strecke As Integer = CInt(31 * zeit_xmin)
+        auslösen(f.PictureBoxTerminGrafik, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, rand, 40, 0))
+        Assert.Same(Cursors.PanEast, f.Cursor)
+        auslösen(f.PictureBoxTerminGrafik, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, rand + strecke, 40, 0))
+        auslösen(f.PictureBoxTerminGrafik, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, rand + strecke, 40, 0))
+        Assert.Equal(Today.AddMinutes(11 * 60 + 30), termin(1).DatumEnde)
+    End Sub
+
+    <Fact>
     Public Sub Ablegen_auf_eine_Zeile_der_Tagesliste_hängt_den_Termin_an_diesen_an()
         Dim f As FrmMain = vorbereiten(Today.AddHours(9), 60, 1, Today.AddHours(14), 60, 1, Today.AddDays(1).AddHours(8), 30, 2)
         Dim ziel As ClassTerm = Nothing
