@@ -1,7 +1,7 @@
 Public Class FormOptionen
     Inherits System.Windows.Forms.Form
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormOptionen_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Vom Server die Checkbox frei geben
         If user > 0 Then CheckBoxnetzfähig.Enabled = False
 
@@ -99,7 +99,7 @@ Public Class FormOptionen
     ''' Everything edited here is written back to shared globals. Font and colour edits take effect
     ''' at once, and only the times, sizes, checkboxes and file path wait for this button.
     ''' </summary>
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOk.Click
+    Private Sub ButtonOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOk.Click
 
         w_termin = NumericUpDownWTermin.Value
         h_termin = NumericUpDownHTermin.Value
@@ -271,7 +271,7 @@ Public Class FormOptionen
 
     End Sub
 
-    Private Sub CheckBoxnetzfähig_CheckedChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBoxnetzfähig.CheckedChanged
+    Private Sub CheckBoxnetzfähig_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBoxnetzfähig.CheckedChanged
 
     End Sub
 

@@ -17,7 +17,7 @@ Public Class FrmFeiertage
     ''' Only slots 1 to one below the upper bound are listed, and any enable value other than 1 puts
     ''' a holiday in the inactive list.
     ''' </summary>
-    Private Sub FormFeiertage_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmFeiertage_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         'Init ListBoxes
         For t = 1 To (feiertag.GetUpperBound(0) - 1)

@@ -61,7 +61,7 @@ Partial Public Class FrmMain
 
 
     '-------------------------------------------------------------
-    Private Sub PictureBox1_MouseDown1(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseDown
+    Private Sub PictureBox1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseDown
 
 
         If Not e.Button = Windows.Forms.MouseButtons.Right Then

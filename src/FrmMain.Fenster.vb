@@ -195,7 +195,7 @@ Partial Public Class FrmMain
         i += 1
     End Sub
 
-    Private Sub ToolBar1_ButtonClick_1(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar1.ButtonClick
+    Private Sub ToolBar1_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar1.ButtonClick
         ' Buttons are matched by their text, so renaming a toolbar button breaks its action.
         Select Case e.Button.Text
             Case "Neu"
@@ -304,7 +304,7 @@ Partial Public Class FrmMain
         frm.ShowDialog()
     End Sub
 
-    Private Sub MenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItemEnde.Click
+    Private Sub MenuItemEnde_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItemEnde.Click
         Me.Close()    'Programm Ende
     End Sub
 
@@ -463,7 +463,7 @@ Partial Public Class FrmMain
 
     End Sub
 
-    Private Sub PictureBox2_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBoxTerminGrafik.DoubleClick
+    Private Sub PictureBoxTerminGrafik_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBoxTerminGrafik.DoubleClick
         Dim t As DateTime
         Dim ft As New frmTermin
         t = Datum_Select.Date

@@ -278,13 +278,13 @@ Partial Public Class FrmMain
     End Sub
 
     'Termin offen
-    Private Sub MenuItemTerminOffen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemTerminAOffen.Click
+    Private Sub MenuItemTerminAOffen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemTerminAOffen.Click
         termin(ClassTermin.index).Status = 4
         Termine_berechnen()
     End Sub
 
     'Termin erledigt
-    Private Sub MenuItemTerminErledigt_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemTerminErledigt.Click
+    Private Sub MenuItemTerminErledigt_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemTerminErledigt.Click
         termin(ClassTermin.index).Status = 3
         Termine_berechnen()
     End Sub

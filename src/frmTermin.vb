@@ -231,7 +231,7 @@ Public Class frmTermin
         termin_muster.Serientyp = ComboBoxWiederholung.SelectedIndex
     End Sub
 
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBoxErinnerung.SelectedIndexChanged
+    Private Sub ComboBoxErinnerung_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBoxErinnerung.SelectedIndexChanged
         termin_muster.Erinnerungszeit = ComboBoxErinnerung.SelectedIndex
     End Sub
 
