@@ -62,7 +62,7 @@ Partial Class FormOptionen
         Me.ButtonAendern = New System.Windows.Forms.Button
         Me.ListBoxSchrift = New System.Windows.Forms.ListBox
         Me.TabPage4 = New System.Windows.Forms.TabPage
-        Me.Label1 = New System.Windows.Forms.Label
+        Me.LabelRahmenstärke = New System.Windows.Forms.Label
         Me.ButtonRahmenfarbe = New System.Windows.Forms.Button
         Me.TrackBarRahmen = New System.Windows.Forms.TrackBar
         Me.ButtonHintergrundfarbe = New System.Windows.Forms.Button
@@ -493,7 +493,7 @@ Partial Class FormOptionen
         '
         'TabPage4
         '
-        Me.TabPage4.Controls.Add(Me.Label1)
+        Me.TabPage4.Controls.Add(Me.LabelRahmenstärke)
         Me.TabPage4.Controls.Add(Me.ButtonRahmenfarbe)
         Me.TabPage4.Controls.Add(Me.TrackBarRahmen)
         Me.TabPage4.Controls.Add(Me.ButtonHintergrundfarbe)
@@ -505,13 +505,13 @@ Partial Class FormOptionen
         Me.TabPage4.TabIndex = 3
         Me.TabPage4.Text = "Rahmen/Farben"
         '
-        'Label1
+        'LabelRahmenstärke
         '
-        Me.Label1.Location = New System.Drawing.Point(216, 208)
-        Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(144, 24)
-        Me.Label1.TabIndex = 5
-        Me.Label1.Text = "Rahmenstärke"
+        Me.LabelRahmenstärke.Location = New System.Drawing.Point(216, 208)
+        Me.LabelRahmenstärke.Name = "LabelRahmenstärke"
+        Me.LabelRahmenstärke.Size = New System.Drawing.Size(144, 24)
+        Me.LabelRahmenstärke.TabIndex = 5
+        Me.LabelRahmenstärke.Text = "Rahmenstärke"
         '
         'ButtonRahmenfarbe
         '
@@ -599,7 +599,7 @@ Partial Class FormOptionen
     Friend WithEvents PictureBoxRahmen As System.Windows.Forms.PictureBox
     Friend WithEvents ButtonHintergrundfarbe As System.Windows.Forms.Button
     Friend WithEvents TrackBarRahmen As System.Windows.Forms.TrackBar
-    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents LabelRahmenstärke As System.Windows.Forms.Label
     Friend WithEvents ButtonRahmenfarbe As System.Windows.Forms.Button
     Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
     Friend WithEvents CheckBoxBackup As System.Windows.Forms.CheckBox

@@ -197,11 +197,11 @@ Public Class FormOptionen
         If i = 1 Or i = 7 Or i = 11 Then
             ButtonRahmenfarbe.Visible = True
             TrackBarRahmen.Visible = True
-            Label1.Visible = True
+            LabelRahmenstärke.Visible = True
         Else
             ButtonRahmenfarbe.Visible = False
             TrackBarRahmen.Visible = False
-            Label1.Visible = False
+            LabelRahmenstärke.Visible = False
         End If
 
         PictureBoxRahmen.Refresh()

@@ -14,11 +14,11 @@
     Private components As System.ComponentModel.IContainer
 
     Friend WithEvents Groupbox1 As System.Windows.Forms.GroupBox
-    Friend WithEvents ComboBox1 As System.Windows.Forms.ComboBox
+    Friend WithEvents ComboBoxMitarbeiter As System.Windows.Forms.ComboBox
     Friend WithEvents Label6 As System.Windows.Forms.Label
     Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents FrmDrucken As System.Windows.Forms.Button
-    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents ButtonAbbruch As System.Windows.Forms.Button
+    Friend WithEvents ButtonVorschau As System.Windows.Forms.Button
     Friend WithEvents ButtonDrucken As System.Windows.Forms.Button
     Friend WithEvents PrintPreviewDialog1 As System.Windows.Forms.PrintPreviewDialog
     Friend WithEvents Label5 As System.Windows.Forms.Label
@@ -66,11 +66,11 @@
         Me.Label2 = New System.Windows.Forms.Label
         Me.DateTimePickerBis = New System.Windows.Forms.DateTimePicker
         Me.DateTimePickerVon = New System.Windows.Forms.DateTimePicker
-        Me.ComboBox1 = New System.Windows.Forms.ComboBox
+        Me.ComboBoxMitarbeiter = New System.Windows.Forms.ComboBox
         Me.Label6 = New System.Windows.Forms.Label
         Me.Label1 = New System.Windows.Forms.Label
-        Me.FrmDrucken = New System.Windows.Forms.Button
-        Me.Button2 = New System.Windows.Forms.Button
+        Me.ButtonAbbruch = New System.Windows.Forms.Button
+        Me.ButtonVorschau = New System.Windows.Forms.Button
         Me.ButtonDrucken = New System.Windows.Forms.Button
         Me.PrintPreviewDialog1 = New System.Windows.Forms.PrintPreviewDialog
         Me.NumericUpDownX = New System.Windows.Forms.NumericUpDown
@@ -129,7 +129,7 @@
         Me.Groupbox1.Controls.Add(Me.Label2)
         Me.Groupbox1.Controls.Add(Me.DateTimePickerBis)
         Me.Groupbox1.Controls.Add(Me.DateTimePickerVon)
-        Me.Groupbox1.Controls.Add(Me.ComboBox1)
+        Me.Groupbox1.Controls.Add(Me.ComboBoxMitarbeiter)
         Me.Groupbox1.Controls.Add(Me.Label6)
         Me.Groupbox1.Controls.Add(Me.Label1)
         Me.Groupbox1.FlatStyle = System.Windows.Forms.FlatStyle.System
@@ -164,13 +164,13 @@
         Me.DateTimePickerVon.Size = New System.Drawing.Size(208, 20)
         Me.DateTimePickerVon.TabIndex = 11
         '
-        'ComboBox1
+        'ComboBoxMitarbeiter
         '
-        Me.ComboBox1.Location = New System.Drawing.Point(120, 32)
-        Me.ComboBox1.Name = "ComboBox1"
-        Me.ComboBox1.Size = New System.Drawing.Size(208, 21)
-        Me.ComboBox1.TabIndex = 10
-        Me.ComboBox1.Text = "ComboBox1"
+        Me.ComboBoxMitarbeiter.Location = New System.Drawing.Point(120, 32)
+        Me.ComboBoxMitarbeiter.Name = "ComboBoxMitarbeiter"
+        Me.ComboBoxMitarbeiter.Size = New System.Drawing.Size(208, 21)
+        Me.ComboBoxMitarbeiter.TabIndex = 10
+        Me.ComboBoxMitarbeiter.Text = "ComboBox1"
         '
         'Label6
         '
@@ -192,25 +192,25 @@
         Me.Label1.TabIndex = 0
         Me.Label1.Text = "von"
         '
-        'FrmDrucken
+        'ButtonAbbruch
         '
-        Me.FrmDrucken.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.FrmDrucken.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.FrmDrucken.Location = New System.Drawing.Point(24, 488)
-        Me.FrmDrucken.Name = "FrmDrucken"
-        Me.FrmDrucken.Size = New System.Drawing.Size(112, 24)
-        Me.FrmDrucken.TabIndex = 8
-        Me.FrmDrucken.Text = "Abbruch"
+        Me.ButtonAbbruch.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.ButtonAbbruch.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ButtonAbbruch.Location = New System.Drawing.Point(24, 488)
+        Me.ButtonAbbruch.Name = "ButtonAbbruch"
+        Me.ButtonAbbruch.Size = New System.Drawing.Size(112, 24)
+        Me.ButtonAbbruch.TabIndex = 8
+        Me.ButtonAbbruch.Text = "Abbruch"
         '
-        'Button2
+        'ButtonVorschau
         '
-        Me.Button2.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.Button2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Button2.Location = New System.Drawing.Point(272, 488)
-        Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(112, 24)
-        Me.Button2.TabIndex = 7
-        Me.Button2.Text = "Druckvorschau"
+        Me.ButtonVorschau.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.ButtonVorschau.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ButtonVorschau.Location = New System.Drawing.Point(272, 488)
+        Me.ButtonVorschau.Name = "ButtonVorschau"
+        Me.ButtonVorschau.Size = New System.Drawing.Size(112, 24)
+        Me.ButtonVorschau.TabIndex = 7
+        Me.ButtonVorschau.Text = "Druckvorschau"
         '
         'ButtonDrucken
         '
@@ -591,8 +591,8 @@
         Me.Controls.Add(Me.GroupBox2)
         Me.Controls.Add(Me.GroupBox3)
         Me.Controls.Add(Me.Groupbox1)
-        Me.Controls.Add(Me.FrmDrucken)
-        Me.Controls.Add(Me.Button2)
+        Me.Controls.Add(Me.ButtonAbbruch)
+        Me.Controls.Add(Me.ButtonVorschau)
         Me.Controls.Add(Me.ButtonDrucken)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Fixed3D
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)

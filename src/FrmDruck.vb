@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 
 Public Class FrmDruck
 
-    Private Sub FrmDrucken_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FrmDrucken.Click
+    Private Sub ButtonAbbruch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonAbbruch.Click
 
         Close()
     End Sub
@@ -24,7 +24,7 @@ Public Class FrmDruck
         druck_neueseite = 0
 
         '-1 Mitarbeitserwert
-        Class_Mitglieder.index = ComboBox1.SelectedIndex + 1
+        Class_Mitglieder.index = ComboBoxMitarbeiter.SelectedIndex + 1
 
         Dim printdialog As PrintDialog
 
@@ -57,14 +57,14 @@ Public Class FrmDruck
         NumericUpDownSchrift.Value = seite.Schriftgröße
         NumericUpDownSpalten.Value = seite.spalten
         NumericUpDownZeilen.Value = seite.zeilen
-        With ComboBox1
+        With ComboBoxMitarbeiter
             For t = 1 To mitglied_ende
                 .Items.Add(mitglied(t).name)
             Next
         End With
 
         ' Reverses the mapping in the click handlers, so stored index 1 selects the first name.
-        ComboBox1.SelectedIndex = Class_Mitglieder.index - 1
+        ComboBoxMitarbeiter.SelectedIndex = Class_Mitglieder.index - 1
 
         NumericUpDownPosx.Value = druck_verschiebeX
         NumericUpDownPosy.Value = druck_verschiebeY
@@ -98,13 +98,13 @@ Public Class FrmDruck
         PrintDocument1.PrinterSettings.PrinterName = printdoc.PrinterSettings.PrinterName
         PrintPreviewDialog1.Document = printdoc
     End Sub
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+    Private Sub ButtonVorschau_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonVorschau.Click
         Dim temp As Integer = Class_Mitglieder.index
         daten_übernehmen()
         Datum_Merke = Datum_Select
         Datum_Select = DateTimePickerVon.Value.Date
         druck_neueseite = 0
-        Class_Mitglieder.index = ComboBox1.SelectedIndex + 1
+        Class_Mitglieder.index = ComboBoxMitarbeiter.SelectedIndex + 1
         ' The preview needs PrintDocument1, whose PrintPage handler draws the pages. This replaces
         ' the document set in Load.
         PrintPreviewDialog1.Document = PrintDocument1

@@ -7,15 +7,15 @@ Partial Public Class FrmMain
 
 #End Region
 
-    Private Sub MenuItem1AnischtTerminpool_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem1AnischtTerminpool.Click
+    Private Sub MenuItemAnsichtTerminpool_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemAnsichtTerminpool.Click
 
         If ansicht_Terminpool = False Then
             ansicht_Terminpool = True
-            MenuItem1AnischtTerminpool.Checked = True
+            MenuItemAnsichtTerminpool.Checked = True
             PanelPool.Visible = True
         Else
             ansicht_Terminpool = False
-            MenuItem1AnischtTerminpool.Checked = False
+            MenuItemAnsichtTerminpool.Checked = False
             PanelPool.Visible = False
         End If
 
@@ -41,7 +41,7 @@ Partial Public Class FrmMain
             MenuItemAnsichtTerminkalender.Enabled = False
             MenuItemAnsichtToolbar.Enabled = False
             MenuItemAnsichtZeitskala.Enabled = False
-            MenuItem1AnischtTerminpool.Enabled = False
+            MenuItemAnsichtTerminpool.Enabled = False
 
             ansicht_Zeitskala = True
             MenuItemAnsichtZeitskala.Checked = True
@@ -66,7 +66,7 @@ Partial Public Class FrmMain
             MenuItemAnsichtTerminkalender.Enabled = True
             MenuItemAnsichtToolbar.Enabled = True
             MenuItemAnsichtZeitskala.Enabled = True
-            MenuItem1AnischtTerminpool.Enabled = True
+            MenuItemAnsichtTerminpool.Enabled = True
 
             SetDesktopBounds(fenster_X, fenster_y, fenster_w, fenster_h)
         End If

@@ -26,7 +26,7 @@ Partial Class FrmMain
     Friend WithEvents Panel2 As System.Windows.Forms.Panel
     Friend WithEvents ContextMenuJahr As System.Windows.Forms.ContextMenu
     Friend WithEvents Splitter3 As System.Windows.Forms.Splitter
-    Friend WithEvents ToolBarButton5 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButtonJahr As System.Windows.Forms.ToolBarButton
     Friend WithEvents MenuItemPool As System.Windows.Forms.MenuItem
     Friend WithEvents PanelPool As System.Windows.Forms.Panel
     Friend WithEvents MenuItemNeu As System.Windows.Forms.MenuItem
@@ -60,7 +60,7 @@ Partial Class FrmMain
     Friend WithEvents MenuItemSchiebeWoche As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItemSchiebeTag As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem2Bearbeiten As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuItemTerminMorgen As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItemTerminVerschieben As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem4 As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem2Löschen As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItemTerminLöschen As System.Windows.Forms.MenuItem
@@ -97,8 +97,8 @@ Partial Class FrmMain
     Friend WithEvents MenuItemhilfstext As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem2Verschieben As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem2Status As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuItem3 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItemAnsicht As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItemVorschlag As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItemAktualisieren As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItemMail As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItemHomepage As System.Windows.Forms.MenuItem
@@ -108,7 +108,7 @@ Partial Class FrmMain
     Friend WithEvents MenuItemAnsichtZeitskala As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItemAnsichtTerminkalender As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItemLaden As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuItem1AnischtTerminpool As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItemAnsichtTerminpool As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItemAnsichtNurZeitskala As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItemNotiz As System.Windows.Forms.MenuItem
     Friend WithEvents StatusBarPanel1 As System.Windows.Forms.StatusBarPanel
@@ -133,7 +133,7 @@ Partial Class FrmMain
     Friend WithEvents MenuItemDrucken As System.Windows.Forms.MenuItem
     Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
     Friend WithEvents ToolBarButton9 As System.Windows.Forms.ToolBarButton
-    Friend WithEvents MenuItem34 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItemTerminStatus As System.Windows.Forms.MenuItem
     Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
     Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
     Friend WithEvents MenuItem32 As System.Windows.Forms.MenuItem
@@ -153,9 +153,9 @@ Partial Class FrmMain
     Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem7 As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem10 As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuItem15 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItemFeiertage As System.Windows.Forms.MenuItem
 
-    Friend WithEvents MenuItem18 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItemOptionen As System.Windows.Forms.MenuItem
 
     Friend WithEvents MenuItem19 As System.Windows.Forms.MenuItem
     Friend WithEvents StatusBar1 As System.Windows.Forms.StatusBar

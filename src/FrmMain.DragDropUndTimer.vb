@@ -53,7 +53,7 @@ Partial Public Class FrmMain
  
         ' The year label is refreshed on every paint, so it follows Datum_Select without a
         ' separate update.
-        ToolBar1.Buttons(10).Text = Datum_Select.Year.ToString
+        ToolBarButtonJahr.Text = Datum_Select.Year.ToString
 
         bildaufbau(e.Graphics)
 

@@ -68,11 +68,11 @@ Partial Public Class FrmMain
 
         If ansicht_Terminpool Then
             ansicht_Terminpool = True
-            MenuItem1AnischtTerminpool.Checked = True
+            MenuItemAnsichtTerminpool.Checked = True
             PanelPool.Visible = True
         Else
             ansicht_Terminpool = False
-            MenuItem1AnischtTerminpool.Checked = False
+            MenuItemAnsichtTerminpool.Checked = False
             PanelPool.Visible = False
         End If
 
@@ -92,7 +92,7 @@ Partial Public Class FrmMain
             MenuItemAnsichtTerminkalender.Enabled = False
             MenuItemAnsichtToolbar.Enabled = False
             MenuItemAnsichtZeitskala.Enabled = False
-            MenuItem1AnischtTerminpool.Enabled = False
+            MenuItemAnsichtTerminpool.Enabled = False
 
             ansicht_Zeitskala = True
             MenuItemAnsichtZeitskala.Checked = True
@@ -236,15 +236,13 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub PictureBox1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
-        ' Button index 10 shows the year, so the toolbar button order must keep that button at
-        ' position 10.
-        ToolBar1.Buttons(10).Text = Datum_Select.Year.ToString
+        ToolBarButtonJahr.Text = Datum_Select.Year.ToString
         Dim gr As Graphics = e.Graphics
         bildaufbau(gr)
     End Sub
 
 
-    Private Sub MenuItem15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem15.Click
+    Private Sub MenuItemFeiertage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItemFeiertage.Click
         Dim frm As New FrmFeiertage
         frm.ShowDialog()
     End Sub
@@ -275,7 +273,7 @@ Partial Public Class FrmMain
 
     End Sub
 
-    Private Sub MenuItem18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem18.Click
+    Private Sub MenuItemOptionen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItemOptionen.Click
         Dim opt As New FormOptionen
         opt.ShowDialog()
         Termine_berechnen()
@@ -421,7 +419,7 @@ Partial Public Class FrmMain
         End Try
     End Sub
 
-    Private Sub MenuItem3_Click_2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
+    Private Sub MenuItemVorschlag_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItemVorschlag.Click
         Try
             System.Diagnostics.Process.Start("http://www.support-portal.example/vorschlag.aspx?programm=" & programm_name & "&version=" & ClassProgramm.version)
         Catch

@@ -19,8 +19,8 @@ Partial Public Class FrmMain
         Me.MenuItemEnde = New System.Windows.Forms.MenuItem
         Me.MenuItem10 = New System.Windows.Forms.MenuItem
         Me.MenuItemMitglieder = New System.Windows.Forms.MenuItem
-        Me.MenuItem18 = New System.Windows.Forms.MenuItem
-        Me.MenuItem15 = New System.Windows.Forms.MenuItem
+        Me.MenuItemOptionen = New System.Windows.Forms.MenuItem
+        Me.MenuItemFeiertage = New System.Windows.Forms.MenuItem
         Me.MenuItemNotiz = New System.Windows.Forms.MenuItem
         Me.MenuItem4 = New System.Windows.Forms.MenuItem
         Me.MenuItemTerminN = New System.Windows.Forms.MenuItem
@@ -42,12 +42,12 @@ Partial Public Class FrmMain
         Me.MenuItem2AErledigt = New System.Windows.Forms.MenuItem
         Me.MenuItem2Pool = New System.Windows.Forms.MenuItem
         Me.MenuItem2Verknüpfung = New System.Windows.Forms.MenuItem
-        Me.MenuItem2 = New System.Windows.Forms.MenuItem
+        Me.MenuItemAnsicht = New System.Windows.Forms.MenuItem
         Me.MenuItemAnsichtToolbar = New System.Windows.Forms.MenuItem
         Me.MenuItemAnsichtMonat = New System.Windows.Forms.MenuItem
         Me.MenuItemAnsichtZeitskala = New System.Windows.Forms.MenuItem
         Me.MenuItemAnsichtTerminkalender = New System.Windows.Forms.MenuItem
-        Me.MenuItem1AnischtTerminpool = New System.Windows.Forms.MenuItem
+        Me.MenuItemAnsichtTerminpool = New System.Windows.Forms.MenuItem
         Me.MenuItemAnsichtNurZeitskala = New System.Windows.Forms.MenuItem
         Me.MenuItem5 = New System.Windows.Forms.MenuItem
         Me.MenuItemGestern = New System.Windows.Forms.MenuItem
@@ -60,7 +60,7 @@ Partial Public Class FrmMain
         Me.MenuItemHomepage = New System.Windows.Forms.MenuItem
         Me.MenuItemMail = New System.Windows.Forms.MenuItem
         Me.MenuItemAktualisieren = New System.Windows.Forms.MenuItem
-        Me.MenuItem3 = New System.Windows.Forms.MenuItem
+        Me.MenuItemVorschlag = New System.Windows.Forms.MenuItem
         Me.MenuItemBestellen = New System.Windows.Forms.MenuItem
         Me.MenuItemFreischalten = New System.Windows.Forms.MenuItem
         Me.MenuItem21 = New System.Windows.Forms.MenuItem
@@ -79,7 +79,7 @@ Partial Public Class FrmMain
         Me.ToolBarButton3 = New System.Windows.Forms.ToolBarButton
         Me.ToolBarButton12 = New System.Windows.Forms.ToolBarButton
         Me.ToolBarButton2 = New System.Windows.Forms.ToolBarButton
-        Me.ToolBarButton5 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButtonJahr = New System.Windows.Forms.ToolBarButton
         Me.ContextMenuJahr = New System.Windows.Forms.ContextMenu
         Me.MenuItemJahr1 = New System.Windows.Forms.MenuItem
         Me.MenuItemJahr2 = New System.Windows.Forms.MenuItem
@@ -105,14 +105,14 @@ Partial Public Class FrmMain
         Me.MenuItemTerminNeu = New System.Windows.Forms.MenuItem
         Me.MenuItemTerminBearbeiten = New System.Windows.Forms.MenuItem
         Me.MenuItemTerminLöschen = New System.Windows.Forms.MenuItem
-        Me.MenuItemTerminMorgen = New System.Windows.Forms.MenuItem
+        Me.MenuItemTerminVerschieben = New System.Windows.Forms.MenuItem
         Me.MenuItemSchiebeMin = New System.Windows.Forms.MenuItem
         Me.MenuItemSchiebeStd = New System.Windows.Forms.MenuItem
         Me.MenuItemSchiebeTag = New System.Windows.Forms.MenuItem
         Me.MenuItemSchiebeWoche = New System.Windows.Forms.MenuItem
         Me.MenuItemSchiebeMonat = New System.Windows.Forms.MenuItem
         Me.MenuItemSchiebeJahr = New System.Windows.Forms.MenuItem
-        Me.MenuItem34 = New System.Windows.Forms.MenuItem
+        Me.MenuItemTerminStatus = New System.Windows.Forms.MenuItem
         Me.MenuItemTerminFest = New System.Windows.Forms.MenuItem
         Me.MenuItemTerminFlexibel = New System.Windows.Forms.MenuItem
         Me.MenuItemTerminGeplant = New System.Windows.Forms.MenuItem
@@ -163,7 +163,7 @@ Partial Public Class FrmMain
         '
         'MainMenu1
         '
-        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem1, Me.MenuItem10, Me.MenuItem2, Me.MenuItem13})
+        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem1, Me.MenuItem10, Me.MenuItemAnsicht, Me.MenuItem13})
         '
         'MenuItem1
         '
@@ -221,7 +221,7 @@ Partial Public Class FrmMain
         'MenuItem10
         '
         Me.MenuItem10.Index = 1
-        Me.MenuItem10.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItemMitglieder, Me.MenuItem18, Me.MenuItem15, Me.MenuItemNotiz, Me.MenuItem4, Me.MenuItemTerminN, Me.MenuItem2Bearbeiten, Me.MenuItem2Löschen, Me.MenuItem2Verschieben, Me.MenuItem2Status, Me.MenuItem2Pool, Me.MenuItem2Verknüpfung})
+        Me.MenuItem10.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItemMitglieder, Me.MenuItemOptionen, Me.MenuItemFeiertage, Me.MenuItemNotiz, Me.MenuItem4, Me.MenuItemTerminN, Me.MenuItem2Bearbeiten, Me.MenuItem2Löschen, Me.MenuItem2Verschieben, Me.MenuItem2Status, Me.MenuItem2Pool, Me.MenuItem2Verknüpfung})
         Me.MenuItem10.Text = "&Bearbeiten"
         '
         'MenuItemMitglieder
@@ -230,17 +230,17 @@ Partial Public Class FrmMain
         Me.MenuItemMitglieder.Shortcut = System.Windows.Forms.Shortcut.CtrlA
         Me.MenuItemMitglieder.Text = "Mitarbeiter"
         '
-        'MenuItem18
+        'MenuItemOptionen
         '
-        Me.MenuItem18.Index = 1
-        Me.MenuItem18.Shortcut = System.Windows.Forms.Shortcut.CtrlO
-        Me.MenuItem18.Text = "&Optionen"
+        Me.MenuItemOptionen.Index = 1
+        Me.MenuItemOptionen.Shortcut = System.Windows.Forms.Shortcut.CtrlO
+        Me.MenuItemOptionen.Text = "&Optionen"
         '
-        'MenuItem15
+        'MenuItemFeiertage
         '
-        Me.MenuItem15.Index = 2
-        Me.MenuItem15.Shortcut = System.Windows.Forms.Shortcut.CtrlF
-        Me.MenuItem15.Text = "Feiertage"
+        Me.MenuItemFeiertage.Index = 2
+        Me.MenuItemFeiertage.Shortcut = System.Windows.Forms.Shortcut.CtrlF
+        Me.MenuItemFeiertage.Text = "Feiertage"
         '
         'MenuItemNotiz
         '
@@ -357,11 +357,11 @@ Partial Public Class FrmMain
         Me.MenuItem2Verknüpfung.Index = 11
         Me.MenuItem2Verknüpfung.Text = "Dateiverknüpfung öffnen"
         '
-        'MenuItem2
+        'MenuItemAnsicht
         '
-        Me.MenuItem2.Index = 2
-        Me.MenuItem2.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItemAnsichtToolbar, Me.MenuItemAnsichtMonat, Me.MenuItemAnsichtZeitskala, Me.MenuItemAnsichtTerminkalender, Me.MenuItem1AnischtTerminpool, Me.MenuItemAnsichtNurZeitskala, Me.MenuItem5, Me.MenuItemGestern, Me.MenuItemHeute, Me.MenuItemMorgen})
-        Me.MenuItem2.Text = "Ansicht"
+        Me.MenuItemAnsicht.Index = 2
+        Me.MenuItemAnsicht.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItemAnsichtToolbar, Me.MenuItemAnsichtMonat, Me.MenuItemAnsichtZeitskala, Me.MenuItemAnsichtTerminkalender, Me.MenuItemAnsichtTerminpool, Me.MenuItemAnsichtNurZeitskala, Me.MenuItem5, Me.MenuItemGestern, Me.MenuItemHeute, Me.MenuItemMorgen})
+        Me.MenuItemAnsicht.Text = "Ansicht"
         '
         'MenuItemAnsichtToolbar
         '
@@ -383,10 +383,10 @@ Partial Public Class FrmMain
         Me.MenuItemAnsichtTerminkalender.Index = 3
         Me.MenuItemAnsichtTerminkalender.Text = "Terminkalender"
         '
-        'MenuItem1AnischtTerminpool
+        'MenuItemAnsichtTerminpool
         '
-        Me.MenuItem1AnischtTerminpool.Index = 4
-        Me.MenuItem1AnischtTerminpool.Text = "Terminpool"
+        Me.MenuItemAnsichtTerminpool.Index = 4
+        Me.MenuItemAnsichtTerminpool.Text = "Terminpool"
         '
         'MenuItemAnsichtNurZeitskala
         '
@@ -420,7 +420,7 @@ Partial Public Class FrmMain
         'MenuItem13
         '
         Me.MenuItem13.Index = 3
-        Me.MenuItem13.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItemHilfe, Me.MenuItemhilfstext, Me.MenuItem23, Me.MenuItemHomepage, Me.MenuItemMail, Me.MenuItemAktualisieren, Me.MenuItem3, Me.MenuItemBestellen, Me.MenuItemFreischalten, Me.MenuItem21, Me.MenuItemInfo})
+        Me.MenuItem13.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItemHilfe, Me.MenuItemhilfstext, Me.MenuItem23, Me.MenuItemHomepage, Me.MenuItemMail, Me.MenuItemAktualisieren, Me.MenuItemVorschlag, Me.MenuItemBestellen, Me.MenuItemFreischalten, Me.MenuItem21, Me.MenuItemInfo})
         Me.MenuItem13.Text = "Hilfe"
         '
         'MenuItemHilfe
@@ -455,10 +455,10 @@ Partial Public Class FrmMain
         Me.MenuItemAktualisieren.Index = 5
         Me.MenuItemAktualisieren.Text = "Updates suchen"
         '
-        'MenuItem3
+        'MenuItemVorschlag
         '
-        Me.MenuItem3.Index = 6
-        Me.MenuItem3.Text = "Verbesserungsvorschlag"
+        Me.MenuItemVorschlag.Index = 6
+        Me.MenuItemVorschlag.Text = "Verbesserungsvorschlag"
         '
         'MenuItemBestellen
         '
@@ -506,7 +506,7 @@ Partial Public Class FrmMain
         '
         Me.ToolBar1.Appearance = System.Windows.Forms.ToolBarAppearance.Flat
         Me.ToolBar1.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.ToolBar1.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.ToolBarButton13, Me.ToolBarButton1, Me.ToolBarButton9, Me.ToolBarButton6, Me.ToolBarButton4, Me.ToolBarButton8, Me.ToolBarButton7, Me.ToolBarButton3, Me.ToolBarButton12, Me.ToolBarButton2, Me.ToolBarButton5})
+        Me.ToolBar1.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.ToolBarButton13, Me.ToolBarButton1, Me.ToolBarButton9, Me.ToolBarButton6, Me.ToolBarButton4, Me.ToolBarButton8, Me.ToolBarButton7, Me.ToolBarButton3, Me.ToolBarButton12, Me.ToolBarButton2, Me.ToolBarButtonJahr})
         Me.ToolBar1.DropDownArrows = True
         Me.ToolBar1.ImageList = Me.ImageList1
         Me.ToolBar1.Location = New System.Drawing.Point(0, 0)
@@ -570,12 +570,12 @@ Partial Public Class FrmMain
         Me.ToolBarButton2.ImageIndex = 4
         Me.ToolBarButton2.Text = "Morgen"
         '
-        'ToolBarButton5
+        'ToolBarButtonJahr
         '
-        Me.ToolBarButton5.DropDownMenu = Me.ContextMenuJahr
-        Me.ToolBarButton5.Style = System.Windows.Forms.ToolBarButtonStyle.DropDownButton
-        Me.ToolBarButton5.Text = "9999"
-        Me.ToolBarButton5.ToolTipText = "Aktuelle Jahr"
+        Me.ToolBarButtonJahr.DropDownMenu = Me.ContextMenuJahr
+        Me.ToolBarButtonJahr.Style = System.Windows.Forms.ToolBarButtonStyle.DropDownButton
+        Me.ToolBarButtonJahr.Text = "9999"
+        Me.ToolBarButtonJahr.ToolTipText = "Aktuelle Jahr"
         '
         'ContextMenuJahr
         '
@@ -736,7 +736,7 @@ Partial Public Class FrmMain
         '
         'ContextMenuGrafik
         '
-        Me.ContextMenuGrafik.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItemTerminNeu, Me.MenuItemTerminBearbeiten, Me.MenuItemTerminLöschen, Me.MenuItemTerminMorgen, Me.MenuItem34, Me.MenuItemPool, Me.MenuItemDateiverknüpfung})
+        Me.ContextMenuGrafik.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItemTerminNeu, Me.MenuItemTerminBearbeiten, Me.MenuItemTerminLöschen, Me.MenuItemTerminVerschieben, Me.MenuItemTerminStatus, Me.MenuItemPool, Me.MenuItemDateiverknüpfung})
         '
         'MenuItemTerminNeu
         '
@@ -753,11 +753,11 @@ Partial Public Class FrmMain
         Me.MenuItemTerminLöschen.Index = 2
         Me.MenuItemTerminLöschen.Text = "löschen"
         '
-        'MenuItemTerminMorgen
+        'MenuItemTerminVerschieben
         '
-        Me.MenuItemTerminMorgen.Index = 3
-        Me.MenuItemTerminMorgen.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItemSchiebeMin, Me.MenuItemSchiebeStd, Me.MenuItemSchiebeTag, Me.MenuItemSchiebeWoche, Me.MenuItemSchiebeMonat, Me.MenuItemSchiebeJahr})
-        Me.MenuItemTerminMorgen.Text = "verschieben"
+        Me.MenuItemTerminVerschieben.Index = 3
+        Me.MenuItemTerminVerschieben.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItemSchiebeMin, Me.MenuItemSchiebeStd, Me.MenuItemSchiebeTag, Me.MenuItemSchiebeWoche, Me.MenuItemSchiebeMonat, Me.MenuItemSchiebeJahr})
+        Me.MenuItemTerminVerschieben.Text = "verschieben"
         '
         'MenuItemSchiebeMin
         '
@@ -789,11 +789,11 @@ Partial Public Class FrmMain
         Me.MenuItemSchiebeJahr.Index = 5
         Me.MenuItemSchiebeJahr.Text = "1 Jahr"
         '
-        'MenuItem34
+        'MenuItemTerminStatus
         '
-        Me.MenuItem34.Index = 4
-        Me.MenuItem34.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItemTerminFest, Me.MenuItemTerminFlexibel, Me.MenuItemTerminGeplant, Me.MenuItemTerminErledigt, Me.MenuItemTerminAOffen, Me.MenuItemTerminAErledigt})
-        Me.MenuItem34.Text = "Status ändern"
+        Me.MenuItemTerminStatus.Index = 4
+        Me.MenuItemTerminStatus.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItemTerminFest, Me.MenuItemTerminFlexibel, Me.MenuItemTerminGeplant, Me.MenuItemTerminErledigt, Me.MenuItemTerminAOffen, Me.MenuItemTerminAErledigt})
+        Me.MenuItemTerminStatus.Text = "Status ändern"
         '
         'MenuItemTerminFest
         '

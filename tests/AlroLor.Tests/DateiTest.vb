@@ -62,14 +62,14 @@ Public Class DateiTest
                                        f.CheckBoxBackup.Checked = True
                                        f.ButtonOk.PerformClick()
                                    End Sub)
-        formmain.MenuItem18.PerformClick()
+        formmain.MenuItemOptionen.PerformClick()
         antworten(Of FrmFeiertage)(Sub(f)
                                        f.TextBoxBezeichnung.Text = "Betriebsausflug"
                                        f.MonthCalendar1.SetDate(New Date(2027, 6, 18))
                                        f.ButtonNeu.PerformClick()
                                        f.ButtonOk.PerformClick()
                                    End Sub)
-        formmain.MenuItem15.PerformClick()
+        formmain.MenuItemFeiertage.PerformClick()
         formmain.Close()
         w_termin = 8 : zeit_start = 0 : file_backup = False : feiertag_ende = 0
 

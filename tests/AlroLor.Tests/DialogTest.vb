@@ -130,7 +130,7 @@ Public Class DialogTest
     <Fact>
     Public Sub Ansicht_Terminpool_und_nur_Zeitskala_schalten()
         Dim f As FrmMain = starten()
-        f.MenuItem1AnischtTerminpool.PerformClick()
+        f.MenuItemAnsichtTerminpool.PerformClick()
         Assert.False(ansicht_Terminpool)
         Assert.False(f.PanelPool.Visible)
 
@@ -149,7 +149,7 @@ Public Class DialogTest
         Assert.True(f.MenuItemAnsichtMonat.Enabled)
         Assert.False(f.PanelPool.Visible)
 
-        f.MenuItem1AnischtTerminpool.PerformClick()
+        f.MenuItemAnsichtTerminpool.PerformClick()
         Assert.True(f.PanelPool.Visible)
 
         ' Beim Start mit nur Zeitskala liegt der Streifen oben über die ganze Breite; zurück und
@@ -254,7 +254,7 @@ Public Class DialogTest
                                        f.ButtonAendern.PerformClick()
                                        f.ButtonOk.PerformClick()
                                    End Sub)
-        formmain.MenuItem18.PerformClick()
+        formmain.MenuItemOptionen.PerformClick()
         Assert.Equal({"True", "True"}, {schrift(1).Bold, schrift(1).Italic})
     End Sub
 
