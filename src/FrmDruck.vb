@@ -31,8 +31,7 @@ Public Class FrmDruck
         Try
             printdialog = New PrintDialog
             printdialog.Document = PrintDocument1
-            Dim result As DialogResult = printdialog.ShowDialog
-            If result = DialogResult.OK Then
+            If printdialog.ShowDialog = DialogResult.OK Then
                 PrintDocument1.Print()
             End If
         Catch
@@ -207,7 +206,6 @@ Public Class FrmDruck
             Dim pen1 As New Pen(Color.Black)
             Dim pen2 As New Pen(Color.LightGray)
             pen2.Width = 0.3
-            Dim sf As New System.Drawing.StringFormat
             Dim tag_zeile As Integer = 1
             Dim tag_spalte As Integer = 1
             Dim x_verschieben As Integer = 0
@@ -259,9 +257,6 @@ Public Class FrmDruck
 
                 g.DrawLine(pen1, liniengroesse_boxX.X, liniengroesse_boxX.Y + liniengroesse_boxX.Height, liniengroesse_boxX.X + liniengroesse_boxX.Width, liniengroesse_boxX.Y + liniengroesse_boxX.Height)
 
-                sf.LineAlignment = System.Drawing.StringAlignment.Far
-                sf.Alignment = System.Drawing.StringAlignment.Near
-
                 ' Places the baseline one fifth of the header height above the underline. The
                 ' ascent is converted from design units to page units.
                 Y = liniengroesse_boxX.Y + liniengroesse_boxX.Height - textgroesse_tag.Height / 5
@@ -271,7 +266,6 @@ Public Class FrmDruck
                 ' GenericTypographic drops the default padding, so the digits start at the cell's
                 ' left margin.
                 g.DrawString(CType(Datum_Select.Day, String), schrifttag, Brushes.Black, liniengroesse_boxX.X, Y, System.Drawing.StringFormat.GenericTypographic)
-                sf.Alignment = System.Drawing.StringAlignment.Far
 
                 s = Kalender.GetDayOfWeekName(Datum_Select) & ", " & Datum_Select.ToString("dd.MM.yyyy")
 
@@ -303,14 +297,14 @@ Public Class FrmDruck
                                 ' Text before the first CR is the title, and an empty title prints
                                 ' as "?".
                                 i = InStr(s1, vbCr)
-                                If i > 0 Then s1 = Microsoft.VisualBasic.Left(s1, CType(i - 1, Integer))
+                                If i > 0 Then s1 = Microsoft.VisualBasic.Left(s1, i - 1)
                                 If s1 = "" Then s1 = "?"
                                 If i > 0 Then
                                     s2 = term(t).Text
                                     ' Skips the CR and one more character. For "Meeting" CR LF
                                     ' "Room 2" (length 15, CR at 8), 15 - 8 - 1 = 6 characters
                                     ' remain: "Room 2".
-                                    s2 = Microsoft.VisualBasic.Right(s2, CType(Microsoft.VisualBasic.Len(s2) - i - 1, Integer))
+                                    s2 = Microsoft.VisualBasic.Right(s2, Microsoft.VisualBasic.Len(s2) - i - 1)
                                 Else
                                     s2 = ""
                                 End If
@@ -398,15 +392,15 @@ Public Class FrmDruck
 
                 If tt > ClassTerm.countTerm Then
                     page_Termin = 0
-                    If Datum_Select.Date >= CType(DateTimePickerBis.Value, Date).Date Then
+                    If Datum_Select.Date >= DateTimePickerBis.Value.Date Then
                         e.HasMorePages = False
                         Exit Do
                     Else
                         tt = 0
                         Datum_Select = Datum_Select.Date.AddDays(1)
-                        ' On crossing into January 1, termine_berechnen runs before that day is
+                        ' On crossing into January 1, Termine_berechnen runs before that day is
                         ' laid out.
-                        If Datum_Select.Day = 1 And Datum_Select.Month = 1 Then termine_berechnen()
+                        If Datum_Select.Day = 1 And Datum_Select.Month = 1 Then Termine_berechnen()
                         ' A finished day always starts a new cell. Cells fill top to bottom, then
                         ' left to right, then a new page begins.
                         If tag_zeile < seite.zeilen Then
@@ -428,7 +422,7 @@ Public Class FrmDruck
                 If e.HasMorePages Then Exit Do
             Loop
             schrifttag.Dispose() : schrift.Dispose() : text1.Dispose() : text2.Dispose() : Zeit.Dispose()
-            pen1.Dispose() : pen2.Dispose() : sf.Dispose()
+            pen1.Dispose() : pen2.Dispose()
 
             schritt = 6
 

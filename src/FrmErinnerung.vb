@@ -56,7 +56,7 @@ Public Class FrmErinnerung
             s = termin(erinnerung(t)).Text
             i = InStr(s, vbCr)
             If i > 0 Then
-                s = Strings.Left(s, CInt(i - 1))
+                s = Strings.Left(s, i - 1)
             End If
             s = Strings.Left(s, 30)
             ListBox1.Items.Add(s)

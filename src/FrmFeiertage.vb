@@ -23,7 +23,6 @@ Public Class FrmFeiertage
         For t = 1 To (feiertag.GetUpperBound(0) - 1)
             ' An unset name compares as empty here, so slots without a name are never listed.
             If feiertag(t).name > "" Then
-                i = feiertag(t).enable
                 If (feiertag(t).enable = 1) Then
                     ListBoxAktiv.Items.Add(feiertag(t).name)
                 Else

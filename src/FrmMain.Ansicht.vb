@@ -75,8 +75,7 @@ Partial Public Class FrmMain
 
     Private Sub MenuItemGestern_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemGestern.Click
         ' Wie der Knopf "Gestern": von heute aus gezählt.
-        Dim d As Date = Today
-        Datum_Select = d.AddDays(-1)
+        Datum_Select = Today.AddDays(-1)
         Termine_berechnen()
     End Sub
 
@@ -86,8 +85,7 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub MenuItemMorgen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemMorgen.Click
-        Dim d As Date = Today
-        Datum_Select = d.AddDays(+1)
+        Datum_Select = Today.AddDays(1)
         Termine_berechnen()
     End Sub
 

@@ -119,7 +119,6 @@ Partial Public Class FrmMain
     '-------------------------------------------------------------
     Private Sub PictureBox1_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles PictureBox1.DragDrop
 
-        Dim dauer_termin As TimeSpan
         Dim pos_selecttermin As New Point
         pos_selecttermin = PictureBox1.PointToClient(MousePosition)
         s = e.Data.GetData(DataFormats.Text).ToString
@@ -127,9 +126,6 @@ Partial Public Class FrmMain
             Dim termin_select As Integer
             termin_select = Val(Mid$(s, 7, Len(s) - 6))
             With termin(termin_select)
-                Dim termin_selectende As Date = .DatumEnde
-                dauer_termin = termin_selectende.Subtract(.DatumBeginn)
-
                 Dim xpos As Double
                 xpos = pos_selecttermin.X
                 xpos /= x_screen
@@ -247,8 +243,6 @@ Partial Public Class FrmMain
     Private Sub ListViewPool_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ListViewPool.DragDrop
 
         'In den Pool
-        Dim pos_selecttermin As New Point
-        Dim dauer_termin As TimeSpan
         s = e.Data.GetData(DataFormats.Text).ToString
         If Strings.Left(s, 6) = "Termin" Then
             Dim termin_select As Integer
@@ -315,8 +309,6 @@ Partial Public Class FrmMain
     Private Sub PictureBoxTerminTag_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles PictureBoxTerminTag.DragDrop
 
         Dim dauer_datum As TimeSpan
-        Dim myz As New Point
-        myz = PictureBoxTerminText.PointToClient(MousePosition)
         s = e.Data.GetData(DataFormats.Text).ToString
         If Strings.Left(s, 6) = "Termin" Then
 
@@ -473,76 +465,72 @@ Partial Public Class FrmMain
 
         'Alarm
         If alarm_ende > 0 Then
-            If alarm_ende > 0 Then
-                ' This is the minutes since midnight, for example 14:05 gives 845. It is compared
-                ' with alarm(a, 0).
-                i = TimeOfDay.Hour * 60 + TimeOfDay.Minute
-                For a As Integer = 1 To alarm_ende
-                    If alarm(a, 0) = i Then
-                        ' alarm(a, 1) holds the appointment index. When alarm(a, 2) is 2, the
-                        ' appointment's Extra decides the action; otherwise erinnerung_typ does.
-                        If alarm(a, 2) = 2 Then
-                            Select Case termin(alarm(a, 1)).Extra
-                                Case 1 'Verknüpfung ist nicht für ALarm
+            ' This is the minutes since midnight, for example 14:05 gives 845. It is compared
+            ' with alarm(a, 0).
+            i = TimeOfDay.Hour * 60 + TimeOfDay.Minute
+            For a As Integer = 1 To alarm_ende
+                If alarm(a, 0) = i Then
+                    ' alarm(a, 1) holds the appointment index. When alarm(a, 2) is 2, the
+                    ' appointment's Extra decides the action; otherwise erinnerung_typ does.
+                    If alarm(a, 2) = 2 Then
+                        Select Case termin(alarm(a, 1)).Extra
+                            Case 1 'Verknüpfung ist nicht für ALarm
 
-                                Case 2 'Programmstart
-                                    If IO.File.Exists((termin(alarm(a, 1)).Programmstart)) Then
-                                        System.Diagnostics.Process.Start((termin(alarm(a, 1)).Programmstart))
-                                    End If
+                            Case 2 'Programmstart
+                                If IO.File.Exists((termin(alarm(a, 1)).Programmstart)) Then
+                                    System.Diagnostics.Process.Start((termin(alarm(a, 1)).Programmstart))
+                                End If
 
 
-                                Case 3 'AlroLor schließen
-                                    Me.Close()
+                            Case 3 'AlroLor schließen
+                                Me.Close()
 
-                                Case 5 'SFStammdaten
+                            Case 5 'SFStammdaten
 
-                                Case Else
+                            Case Else
 
-                            End Select
+                        End Select
 
-                        Else
-                            Select Case erinnerung_typ
-                                Case 0 'einzeln
+                    Else
+                        Select Case erinnerung_typ
+                            Case 0 'einzeln
 
-                                    erinnerung_ende += 1
+                                erinnerung_ende += 1
 
-                                    ' erinnerung is filled from index 1, and erinnerung_ende
-                                    ' counts the queued reminders.
-                                    erinnerung(erinnerung_ende) = alarm(a, 1)
-                                    formErinnerung.Show()
+                                ' erinnerung is filled from index 1, and erinnerung_ende
+                                ' counts the queued reminders.
+                                erinnerung(erinnerung_ende) = alarm(a, 1)
+                                formErinnerung.Show()
 
-                                Case 1
-                                    ' Selecting the appointment first makes the edit menu open
-                                    ' this alarm's appointment.
-                                    ClassTermin.index = alarm(a, 1)
-                                    MenuItemTerminBearbeiten.PerformClick()
+                            Case 1
+                                ' Selecting the appointment first makes the edit menu open
+                                ' this alarm's appointment.
+                                ClassTermin.index = alarm(a, 1)
+                                MenuItemTerminBearbeiten.PerformClick()
 
-                                Case 2 'Programmstart
-                                    If IO.File.Exists((termin(alarm(a, 1)).Programmstart)) Then
-                                        System.Diagnostics.Process.Start((termin(alarm(a, 1)).Programmstart))
-                                    End If
+                            Case 2 'Programmstart
+                                If IO.File.Exists((termin(alarm(a, 1)).Programmstart)) Then
+                                    System.Diagnostics.Process.Start((termin(alarm(a, 1)).Programmstart))
+                                End If
 
-                                Case 3 'AlroLor schließen
-                                    Me.Close()
+                            Case 3 'AlroLor schließen
+                                Me.Close()
 
-                                Case 5 'SFStammdaten
+                            Case 5 'SFStammdaten
 
-                                Case Else
+                            Case Else
 
-                            End Select
-                        End If
+                        End Select
                     End If
-                Next
-            End If
+                End If
+            Next
         End If
 
         'Erinnerung
         If erinnerung_fenster And erinnerung_ende > 0 Then
             ' The reminder window is shown once per raised flag, then the flag is cleared.
-            If erinnerung_fenster And erinnerung_ende > 0 Then
-                formErinnerung.Show()
-                erinnerung_fenster = False
-            End If
+            formErinnerung.Show()
+            erinnerung_fenster = False
         End If
 
 

@@ -217,15 +217,13 @@ Partial Public Class FrmMain
             Case "Gestern"
                 ' "Gestern" and "Morgen" are counted from today, not from the date currently
                 ' selected.
-                Dim d As Date = Today
-                Datum_Select = d.AddDays(-1)
+                Datum_Select = Today.AddDays(-1)
                 Termine_berechnen()
             Case "Heute"
                 Datum_Select = Today
                 Termine_berechnen()
             Case "Morgen"
-                Dim d As Date = Today
-                Datum_Select = d.AddDays(+1)
+                Datum_Select = Today.AddDays(1)
                 Termine_berechnen()
             Case "Notizen"
                 MenuItemNotiz.PerformClick()
@@ -237,8 +235,7 @@ Partial Public Class FrmMain
 
     Private Sub PictureBox1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
         ToolBarButtonJahr.Text = Datum_Select.Year.ToString
-        Dim gr As Graphics = e.Graphics
-        bildaufbau(gr)
+        bildaufbau(e.Graphics)
     End Sub
 
 
@@ -257,16 +254,16 @@ Partial Public Class FrmMain
         ButtonTagWeiter.Left = ClientSize.Width - ButtonTagWeiter.Width
 
 
-        PictureBoxTerminTag.Left = CInt(termintext_rand)
-        PictureBoxTerminTag.Top = CInt(termintext_rand)
+        PictureBoxTerminTag.Left = termintext_rand
+        PictureBoxTerminTag.Top = termintext_rand
         ' The width leaves one termintext_rand on the left and two on the right inside
         ' PanelTerminText.
-        PictureBoxTerminTag.Width = CInt(PanelTerminText.Size.Width - (termintext_rand * 3))
+        PictureBoxTerminTag.Width = PanelTerminText.Size.Width - (termintext_rand * 3)
         PictureBoxTerminTag.Height = 40
 
-        PictureBoxTerminText.Left = CInt(termintext_rand)
-        PictureBoxTerminText.Width = CInt(PanelTerminText.Size.Width - (termintext_rand * 3))
-        PictureBoxTerminText.Top = CInt(termintext_rand + PictureBoxTerminTag.Height)
+        PictureBoxTerminText.Left = termintext_rand
+        PictureBoxTerminText.Width = PanelTerminText.Size.Width - (termintext_rand * 3)
+        PictureBoxTerminText.Top = termintext_rand + PictureBoxTerminTag.Height
         PictureBoxTerminText.Height = 1000
 
         Me.Refresh()
@@ -467,7 +464,7 @@ Partial Public Class FrmMain
         t = Datum_Select.Date
         ' Snaps the clicked minute down to the grid. With zeit_klick 617 and zeit_raster 15, 617 \
         ' 15 = 41 and 41 * 15 = 615, so the new appointment starts at 10:15 on the selected day.
-        t = t.AddMinutes(CInt(zeit_klick \ zeit_raster) * zeit_raster)
+        t = t.AddMinutes((zeit_klick \ zeit_raster) * zeit_raster)
         ' The appointment is added before the dialog opens so frmTermin has an entry to edit.
         ' Cancel deletes it again, so an abandoned double-click leaves no empty appointment.
         termin(0).add(t)
@@ -477,8 +474,7 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub PictureBoxTerminGrafik_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PictureBoxTerminGrafik.Paint
-        Dim gr As Graphics = e.Graphics
-        termingrafik(gr)
+        termingrafik(e.Graphics)
     End Sub
 
     Private Sub PictureBoxTerminGrafik_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBoxTerminGrafik.Resize
@@ -486,8 +482,6 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub PictureBoxTerminGrafik_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBoxTerminGrafik.MouseUp
-        Dim t As DateTime
-
         ' Converts the click x position into minutes since midnight, rounded down. zeit_xmin is
         ' pixels per minute. With zeit_xstart 50, zeit_xmin 2 and zeit_start 480, a click at x =
         ' 290 gives 240 / 2 + 480 = 600, which is 10:00.

@@ -128,7 +128,7 @@ Partial Public Class FrmMain
                 ' Only the left edge moves, so the width grows by the distance it moved left and
                 ' the right edge stays put. For example, Left 100 and Width 60 dragged to Left 90
                 ' gives Width 70, and the right edge stays at 160.
-                PictureBoxSchieben.Width = CType((PictureBoxSchieben.Width + (i - PictureBoxSchieben.Left)), Single)
+                PictureBoxSchieben.Width = PictureBoxSchieben.Width + (i - PictureBoxSchieben.Left)
                 select_start = e.X - PictureBoxSchieben.Left
             ElseIf formmain.Cursor Is Cursors.PanEast Then
                 PictureBoxSchieben.Width = PictureBoxSchieben.Width + (e.X - select_start)
@@ -161,19 +161,14 @@ Partial Public Class FrmMain
 
 #Region " Schiebebalken "
     Private Sub PictureBoxSchieben_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PictureBoxSchieben.Paint
-        Dim zeitdifferenz As New TimeSpan
-        Dim stringFormat As New StringFormat()
         Dim fnt As New Font("Arial", 8)
         Dim datum As New DateTime
-        Dim layoutRect As New RectangleF()
-        zeitdifferenz = termin(term(ClassTerm.IndexTerm).Referenz).DatumEnde.Subtract(termin(term(ClassTerm.IndexTerm).Referenz).DatumBeginn)
         ' Only the time of day is printed, so the date has no effect. zeit_klick holds the snapped
         ' minute from the Move handler.
         datum = Today.Date
         datum = datum.AddMinutes(zeit_klick)
-        e.Graphics.DrawString(datum.ToString("t"), fnt, Brushes.Black, CType(1, Single), CType(1, Single))
+        e.Graphics.DrawString(datum.ToString("t"), fnt, Brushes.Black, 1, 1)
         fnt.Dispose()
-        stringFormat.Dispose()
     End Sub
 #End Region
 
@@ -372,32 +367,32 @@ Partial Public Class FrmMain
         ' The menu text is read as a year and turned into an offset from the selected year. Val
         ' returns 0 for text without a number, and that offset leads AddYears to year 0, which
         ' throws ArgumentOutOfRangeException.
-        i = CType((Val(MenuItemJahr1.Text) - Datum_Select.Year), Single)
-        Datum_Select = Datum_Select.AddYears(CInt(i))
+        i = Val(MenuItemJahr1.Text) - Datum_Select.Year
+        Datum_Select = Datum_Select.AddYears(i)
         Termine_berechnen()
     End Sub
 
     Private Sub MenuItemJahr2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemJahr2.Click
-        i = CType((Val(MenuItemJahr2.Text) - Datum_Select.Year), Single)
-        Datum_Select = Datum_Select.AddYears(CInt(i))
+        i = Val(MenuItemJahr2.Text) - Datum_Select.Year
+        Datum_Select = Datum_Select.AddYears(i)
         Termine_berechnen()
     End Sub
 
     Private Sub MenuItemJahr3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemJahr3.Click
-        i = CType((Val(MenuItemJahr3.Text) - Datum_Select.Year), Single)
-        Datum_Select = Datum_Select.AddYears(CInt(i))
+        i = Val(MenuItemJahr3.Text) - Datum_Select.Year
+        Datum_Select = Datum_Select.AddYears(i)
         Termine_berechnen()
     End Sub
 
     Private Sub MenuItemJahr4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemJahr4.Click
-        i = CType((Val(MenuItemJahr4.Text) - Datum_Select.Year), Single)
-        Datum_Select = Datum_Select.AddYears(CInt(i))
+        i = Val(MenuItemJahr4.Text) - Datum_Select.Year
+        Datum_Select = Datum_Select.AddYears(i)
         Termine_berechnen()
     End Sub
 
     Private Sub MenuItemJahr5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemJahr5.Click
-        i = CType((Val(MenuItemJahr5.Text) - Datum_Select.Year), Single)
-        Datum_Select = Datum_Select.AddYears(CInt(i))
+        i = Val(MenuItemJahr5.Text) - Datum_Select.Year
+        Datum_Select = Datum_Select.AddYears(i)
         Termine_berechnen()
     End Sub
 
@@ -436,13 +431,11 @@ Partial Public Class FrmMain
         If e.Button = MouseButtons.Right Then
             termin_select2 = 0
             Dim p As Point
-            Dim tagesdatum As DateTime
             ' The first appointment whose text row spans e.Y and which starts on the selected day
             ' is taken. Rows from other days are skipped.
             For t = 1 To ClassTerm.countTerm
                 If e.Y >= term(t).y1 And e.Y <= term(t).y2 Then
-                    tagesdatum = term(t).DatumBeginn
-                    If tagesdatum.Date = Datum_Select.Date Then
+                    If term(t).DatumBeginn.Date = Datum_Select.Date Then
                         termin_select2 = t
                         ClassTerm.IndexTerm = termin_select2
                         ClassTermin.index = term(termin_select2).Referenz
@@ -474,11 +467,9 @@ Partial Public Class FrmMain
             xposmausdrag = e.X
             yposmausdrag = e.Y
             termin_select2 = 0
-            Dim tagesdatum As DateTime
             For t = 1 To ClassTerm.countTerm
                 If e.Y >= term(t).y1 And e.Y <= term(t).y2 Then
-                    tagesdatum = term(t).DatumBeginn
-                    If tagesdatum.Date = Datum_Select.Date Then
+                    If term(t).DatumBeginn.Date = Datum_Select.Date Then
                         termin_select2 = t
                         ClassTerm.IndexTerm = termin_select2
                         ClassTermin.index = term(termin_select2).Referenz
@@ -518,7 +509,7 @@ Partial Public Class FrmMain
             End If
         Next
         If i > 0 Then
-            ListViewPool.DoDragDrop("Termin" + Str(Int(i)), DragDropEffects.Move)
+            ListViewPool.DoDragDrop("Termin" + Str(i), DragDropEffects.Move)
         End If
     End Sub
 

@@ -73,7 +73,7 @@ Public Class ClassTerm
     ''' Nothing.
     ''' </summary>
     Public Function sort()
-        Dim i, i1 As Integer
+        Dim i As Integer
         If countTerm > 0 Then
             Dim datumA(countTerm - 1) As Date
             Dim Index(countTerm - 1) As Integer
