@@ -94,19 +94,19 @@ Partial Public Class FrmMain
                     End If
                 Next
                 If termin_select2 = 0 Then
-                    ' Items 1 to 5 only apply to a hit appointment. Item 0 and any later items
-                    ' stay visible.
-                    ContextMenuGrafik.MenuItems(1).Visible = False
-                    ContextMenuGrafik.MenuItems(2).Visible = False
-                    ContextMenuGrafik.MenuItems(3).Visible = False
-                    ContextMenuGrafik.MenuItems(4).Visible = False
-                    ContextMenuGrafik.MenuItems(5).Visible = False
+                    ' These items only apply to a hit appointment. Neuer Termin stays visible, and
+                    ' the link item follows the Popup handler.
+                    MenuItemTerminBearbeiten.Visible = False
+                    MenuItemTerminLöschen.Visible = False
+                    MenuItemTerminVerschieben.Visible = False
+                    MenuItemTerminStatus.Visible = False
+                    MenuItemPool.Visible = False
                 Else
-                    ContextMenuGrafik.MenuItems(1).Visible = True
-                    ContextMenuGrafik.MenuItems(2).Visible = True
-                    ContextMenuGrafik.MenuItems(3).Visible = True
-                    ContextMenuGrafik.MenuItems(4).Visible = True
-                    ContextMenuGrafik.MenuItems(5).Visible = True
+                    MenuItemTerminBearbeiten.Visible = True
+                    MenuItemTerminLöschen.Visible = True
+                    MenuItemTerminVerschieben.Visible = True
+                    MenuItemTerminStatus.Visible = True
+                    MenuItemPool.Visible = True
                 End If
                 p.X = e.X
                 p.Y = e.Y
@@ -446,17 +446,17 @@ Partial Public Class FrmMain
                 End If
             Next
             If termin_select2 = 0 Then
-                ContextMenuGrafik.MenuItems(1).Visible = False
-                ContextMenuGrafik.MenuItems(2).Visible = False
-                ContextMenuGrafik.MenuItems(3).Visible = False
-                ContextMenuGrafik.MenuItems(4).Visible = False
-                ContextMenuGrafik.MenuItems(5).Visible = False
+                MenuItemTerminBearbeiten.Visible = False
+                MenuItemTerminLöschen.Visible = False
+                MenuItemTerminVerschieben.Visible = False
+                MenuItemTerminStatus.Visible = False
+                MenuItemPool.Visible = False
             Else
-                ContextMenuGrafik.MenuItems(1).Visible = True
-                ContextMenuGrafik.MenuItems(2).Visible = True
-                ContextMenuGrafik.MenuItems(3).Visible = True
-                ContextMenuGrafik.MenuItems(4).Visible = True
-                ContextMenuGrafik.MenuItems(5).Visible = True
+                MenuItemTerminBearbeiten.Visible = True
+                MenuItemTerminLöschen.Visible = True
+                MenuItemTerminVerschieben.Visible = True
+                MenuItemTerminStatus.Visible = True
+                MenuItemPool.Visible = True
             End If
             p.X = e.X
             ' Show uses coordinates relative to PictureBoxTerminGrafik, so the text box click is
@@ -520,17 +520,17 @@ Partial Public Class FrmMain
                 ' termin_select is 0 in this branch, so no appointment is current while the pool
                 ' menu is open.
                 ClassTermin.index = termin_select
-                ContextMenuGrafik.MenuItems(1).Visible = False
-                ContextMenuGrafik.MenuItems(2).Visible = False
-                ContextMenuGrafik.MenuItems(3).Visible = False
-                ContextMenuGrafik.MenuItems(4).Visible = False
-                ContextMenuGrafik.MenuItems(5).Visible = False
+                MenuItemTerminBearbeiten.Visible = False
+                MenuItemTerminLöschen.Visible = False
+                MenuItemTerminVerschieben.Visible = False
+                MenuItemTerminStatus.Visible = False
+                MenuItemPool.Visible = False
             Else
-                ContextMenuGrafik.MenuItems(1).Visible = True
-                ContextMenuGrafik.MenuItems(2).Visible = True
-                ContextMenuGrafik.MenuItems(3).Visible = True
-                ContextMenuGrafik.MenuItems(4).Visible = True
-                ContextMenuGrafik.MenuItems(5).Visible = True
+                MenuItemTerminBearbeiten.Visible = True
+                MenuItemTerminLöschen.Visible = True
+                MenuItemTerminVerschieben.Visible = True
+                MenuItemTerminStatus.Visible = True
+                MenuItemPool.Visible = True
             End If
             Dim p As Point
             ' The pool sits to the right of the text box and below the graph, so its click point
