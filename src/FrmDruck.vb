@@ -228,7 +228,6 @@ Public Class FrmDruck
             Dim s_timer As SizeF = g.MeasureString("22:00 - 22:00 ", Zeit)
             Dim textgroesse_tag As SizeF = g.MeasureString("99", schrifttag)
 
-            Dim s_abstand As SizeF
             Dim s_unit As SizeF
 
             ' Resumes at the sort position where the previous page stopped. page_Termin is 0 when
@@ -270,7 +269,7 @@ Public Class FrmDruck
                 s = Kalender.GetDayOfWeekName(Datum_Select) & ", " & Datum_Select.ToString("dd.MM.yyyy")
 
                 Dim textgroesse As SizeF
-                X = liniengroesse_boxX.X + liniengroesse_boxX.Width - s_abstand.Width - g.MeasureString(s, schrift).Width
+                X = liniengroesse_boxX.X + liniengroesse_boxX.Width - g.MeasureString(s, schrift).Width
                 Y = liniengroesse_boxX.Y + liniengroesse_boxX.Height - textgroesse_tag.Height / 5
                 Y = Y - schrift.FontFamily.GetCellAscent(schrift.Style) * schrift.GetHeight(g) / schrift.FontFamily.GetLineSpacing(FontStyle.Regular)
 
