@@ -244,12 +244,12 @@ Public Class FormOptionen
         ' 2-pixel frame.
         p.Width = rahmen(i1).Value / 2.5
 
-        Dim Tab As Graphics = e.Graphics 'Palette
+        Dim gr As Graphics = e.Graphics 'Palette
 
         ' The rectangle is inset by 10 on each side. The extra pixel allows for DrawRectangle
         ' drawing one pixel beyond the given width.
-        Tab.FillRectangle(b, 10, 10, PictureBoxRahmen.Width - 21, PictureBoxRahmen.Height - 21)
-        Tab.DrawRectangle(p, 10, 10, PictureBoxRahmen.Width - 21, PictureBoxRahmen.Height - 21)
+        gr.FillRectangle(b, 10, 10, PictureBoxRahmen.Width - 21, PictureBoxRahmen.Height - 21)
+        gr.DrawRectangle(p, 10, 10, PictureBoxRahmen.Width - 21, PictureBoxRahmen.Height - 21)
         b.Dispose()
         p.Dispose()
     End Sub

@@ -11,7 +11,7 @@ Public Class FrmDruck
       ButtonDrucken.Click
 
         ' anzeige, the shown date and the employee are kept and restored around the print.
-        Dim temp As String = anzeige
+        Dim anzeige_merke As String = anzeige
         Dim mitarbeiter As Integer = Class_Mitglieder.index
 
         ' PrintPage reads only seite, the druck_ values and the two date pickers, so the dialog
@@ -38,7 +38,7 @@ Public Class FrmDruck
             sf.MSG("Fehlermeldung", "Fehler beim Drucken!", ClassSFTools.MyMessageBox.Ok)
             sf.fehlerLog("Drucken - ")
         End Try
-        anzeige = temp
+        anzeige = anzeige_merke
         Datum_Select = Datum_Merke
         Class_Mitglieder.index = mitarbeiter
     End Sub
@@ -98,7 +98,7 @@ Public Class FrmDruck
         PrintPreviewDialog1.Document = printdoc
     End Sub
     Private Sub ButtonVorschau_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonVorschau.Click
-        Dim temp As Integer = Class_Mitglieder.index
+        Dim mitarbeiter As Integer = Class_Mitglieder.index
         daten_übernehmen()
         Datum_Merke = Datum_Select
         Datum_Select = DateTimePickerVon.Value.Date
@@ -115,7 +115,7 @@ Public Class FrmDruck
 
         ' Restores the shown date and employee, so the main view is unchanged after the preview.
         Datum_Select = Datum_Merke
-        Class_Mitglieder.index = temp
+        Class_Mitglieder.index = mitarbeiter
     End Sub
 
     Private Sub FrmDruck_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed

@@ -173,8 +173,8 @@ Partial Public Class FrmMain
     Private Sub PictureBoxTerminText_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles PictureBoxTerminText.DragDrop
 
         Dim dauer_datum As TimeSpan
-        Dim myz As New Point
-        myz = PictureBoxTerminText.PointToClient(MousePosition)
+        Dim pos_selecttermin As New Point
+        pos_selecttermin = PictureBoxTerminText.PointToClient(MousePosition)
         s = e.Data.GetData(DataFormats.Text).ToString
         If Strings.Left(s, 6) = "Termin" Then
 
@@ -190,7 +190,7 @@ Partial Public Class FrmMain
             ' only entries on the selected day. The first match wins.
             termin_select2 = 0
             For t = 1 To ClassTerm.countTerm
-                If myz.Y >= term(t).y1 And myz.Y <= term(t).y2 Then
+                If pos_selecttermin.Y >= term(t).y1 And pos_selecttermin.Y <= term(t).y2 Then
                     With term(t)
                         If .DatumBeginn.Date = Datum_Select.Date Then
                             termin_select2 = t

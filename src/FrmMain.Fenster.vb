@@ -18,7 +18,7 @@ Partial Public Class FrmMain
         PictureBox1.AllowDrop = True
 
         HelpProvider1.HelpNamespace = pathProgramm & "\hilfe.chm"
-        Dim str() As String = System.Environment.GetCommandLineArgs()
+        Dim argumente() As String = System.Environment.GetCommandLineArgs()
 
         StatusBarPanel2.Text = Today.ToLongDateString & " "
 
@@ -111,8 +111,8 @@ Partial Public Class FrmMain
         PictureBoxTerminGrafik.BackColor = rahmen(29).colorBack
         PanelTerminText.BackColor = rahmen(31).colorBack
 
-        If str.Length > 1 Then
-            ModInit.s = str(1)
+        If argumente.Length > 1 Then
+            ModInit.s = argumente(1)
         End If
 
         ' The shareware version opens on the tab for shareware_monat instead of the current month.
@@ -131,11 +131,11 @@ Partial Public Class FrmMain
 
 
         ' GetCommandLineArgs puts the program path first, so a second element is the file to open.
-        If str.Length > 1 Then
+        If argumente.Length > 1 Then
             Dim fi As New System.IO.FileInfo(ModInit.s)
             If fi.Exists Then
-                daten_laden(str(1))
-                file_select = str(1)
+                daten_laden(argumente(1))
+                file_select = argumente(1)
                 StatusBarPanel1.Text = "Aktuelle Datei: " & file_select
             End If
 
@@ -460,7 +460,7 @@ Partial Public Class FrmMain
 
     Private Sub PictureBoxTerminGrafik_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBoxTerminGrafik.DoubleClick
         Dim t As DateTime
-        Dim ft As New frmTermin
+        Dim dia As New frmTermin
         t = Datum_Select.Date
         ' Snaps the clicked minute down to the grid. With zeit_klick 617 and zeit_raster 15, 617 \
         ' 15 = 41 and 41 * 15 = 615, so the new appointment starts at 10:15 on the selected day.
@@ -468,7 +468,7 @@ Partial Public Class FrmMain
         ' The appointment is added before the dialog opens so frmTermin has an entry to edit.
         ' Cancel deletes it again, so an abandoned double-click leaves no empty appointment.
         termin(0).add(t)
-        If ft.ShowDialog() = DialogResult.Cancel Then
+        If dia.ShowDialog() = DialogResult.Cancel Then
             termin(0).delete()
         End If
     End Sub

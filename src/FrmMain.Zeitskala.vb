@@ -176,7 +176,7 @@ Partial Public Class FrmMain
 #Region " Terminmenu (Rechtsklick)"
     'neuen Termin anlegen
     Private Sub MenuItemTerminNeu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemTerminNeu.Click
-        Dim klick As New frmTermin
+        Dim dia As New frmTermin
         Dim datum As DateTime
         datum = Datum_Select.Date
         ' A new appointment starts where the current one ends, but only if that end is on the
@@ -189,15 +189,15 @@ Partial Public Class FrmMain
         End If
         termin(0).add(datum)
         ' Cancel removes the entry that add created, through the same termin(0) object.
-        If klick.ShowDialog = DialogResult.Cancel Then
+        If dia.ShowDialog = DialogResult.Cancel Then
             termin(0).delete()
         End If
     End Sub
 
     'Termin bearbeiten
     Private Sub MenuItemTerminBearbeiten_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemTerminBearbeiten.Click
-        Dim klick As New frmTermin
-        klick.ShowDialog()
+        Dim dia As New frmTermin
+        dia.ShowDialog()
     End Sub
 
     'Termin löschen
